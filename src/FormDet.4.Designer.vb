@@ -1,0 +1,50 @@
+Partial Class FormDet
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents LabHomeCounty As Label
+    Friend WithEvents TbEmail As TextBox
+    Friend WithEvents LabEmail As Label
+    Friend WithEvents TbAge As TextBox
+    Friend WithEvents LabAge As Label
+    Friend WithEvents LabBlkLn3 As Label
+    Friend WithEvents TbXmtrCounty As TextBox
+    Friend WithEvents LabXmtrCounty As Label
+    Friend WithEvents LabContinent As Label
+    Friend WithEvents ComboContinent As ComboBox
+    Friend WithEvents TbLong As TextBox
+    Friend WithEvents LabLong As Label
+    Friend WithEvents CheckBox3rdPartyYn As CheckBox
+    Friend WithEvents TbCqZone As TextBox
+    Friend WithEvents LabCqZone As Label
+    Friend WithEvents TbGrid As TextBox
+    Friend WithEvents LabGrid As Label
+    Friend WithEvents LabMisc As Label
+    Friend WithEvents TbFist As TextBox
+    Friend WithEvents LabFist As Label
+    Friend WithEvents Tb1010 As TextBox
+    Friend WithEvents Lab1010 As Label
+    Friend WithEvents ComboIota As ComboBox
+    Friend WithEvents LabIota As Label
+    Friend WithEvents LabHowContact As Label
+    Friend WithEvents ComboHowContact As ComboBox
+    Friend WithEvents CheckBoxYL As CheckBox
+    Friend WithEvents CheckBoxMobile As CheckBox
+    Friend WithEvents CheckBoxQrp As CheckBox
+    Friend WithEvents LabSatName As Label
+    Friend WithEvents CheckBoxQsoConfirmed As CheckBox
+    Friend WithEvents CheckBoxConfReq As CheckBox
+    Friend WithEvents CheckBoxQslRcvd As CheckBox
+    Friend WithEvents TbDateQslSent As TextBox
+    Friend WithEvents LabDateQslSent As Label
+    Friend WithEvents CheckBoxQslSent As CheckBox
+    Friend WithEvents TbQslMngr As TextBox
+    Friend WithEvents LabQslMngr As Label
+    Friend WithEvents LabBlkLn4 As Label
+    Friend WithEvents LabMyStuff As Label
+    Friend WithEvents LabMyAntenna As Label
+    Friend WithEvents LabMyLocation As Label
+    Friend WithEvents LabMyRig As Label
+    Friend WithEvents LabMyXmtrPower As Label
+    Friend WithEvents LabBlkLn5 As Label
+    Friend WithEvents LabDtLic As Label
+End Class

@@ -1,0 +1,54 @@
+Partial Class FormFd
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ButtonExit As Button
+    Friend WithEvents LabCall As Label
+    Friend WithEvents TbCall As TextBox
+    Friend WithEvents ListViewLog As ListView
+    Friend WithEvents TbSection As TextBox
+    Friend WithEvents LabSection As Label
+    Friend WithEvents TbClass As TextBox
+    Friend WithEvents LabClass As Label
+    Friend WithEvents ButtonResetTime As Button
+    Friend WithEvents ButtonAdd As Button
+    Friend WithEvents LabTime As Label
+    Friend WithEvents LabNaAdr As Label
+    Friend WithEvents LabUtc As Label
+    Friend WithEvents TbUtcTime As TextBox
+    Friend WithEvents TbUtcDate As TextBox
+    Friend WithEvents TbMyReptToHim As TextBox
+    Friend WithEvents ChkBoxNatPow As CheckBox
+    Friend WithEvents ChkBoxSat As CheckBox
+    Friend WithEvents TbNotes As TextBox
+    Friend WithEvents LabNotes As Label
+    Friend WithEvents PicBoxUsMap As PictureBox
+    Friend WithEvents PicBoxVeMap As PictureBox
+    Friend WithEvents LabCwN As Label
+    Friend WithEvents LabCw As Label
+    Friend WithEvents LabDigN As Label
+    Friend WithEvents LabDig As Label
+    Friend WithEvents LabPhoneN As Label
+    Friend WithEvents LabPhone As Label
+    Friend WithEvents LabTotN As Label
+    Friend WithEvents LabTot As Label
+    Friend WithEvents ButtonDel As Button
+    Friend WithEvents ButtonPrint As Button
+    Friend WithEvents TbFreq As TextBox
+    Friend WithEvents LabFreq As Label
+    Friend WithEvents LabMode As Label
+    Friend WithEvents LabBand As Label
+    Friend WithEvents ComboBand As ComboBox
+    Friend WithEvents LabBot As Label
+    Friend WithEvents LabMyReptToHim As Label
+    Friend WithEvents LabBear As Label
+    Friend WithEvents TimerOneSec As Timer
+    Friend WithEvents PbNoFocus As PictureBox
+    Friend WithEvents TbGotaOp As TextBox
+    Friend WithEvents LabGotaOp As Label
+    Friend WithEvents LabRtEdge As Label
+    Friend WithEvents TbDummy As TextBox
+    Friend WithEvents ButtonQm As Button
+    Friend WithEvents PicBoxWoMap As PictureBox
+    Friend WithEvents ComboMode As ComboBox
+    Friend WithEvents LabLogName As Label
+End Class

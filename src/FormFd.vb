@@ -1,0 +1,91 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.Runtime.InteropServices
+Imports System.Threading
+
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class FormFd
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Controls exist only after InitializeComponent returns, so code that touches these fields
+    ''' must come after it.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            ' Components are released only on an explicit Dispose, not from the finalizer, and
+            ' only if the designer created the container.
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            ' This runs in Finally so the base form still frees its window handle even if
+            ' disposing the components throws.
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents PicBoxBandChart As System.Windows.Forms.PictureBox
+    Friend WithEvents ButtonRep As Button
+    Friend WithEvents TbTop As TextBox
+    Friend WithEvents ButtonDf As Button
+    Friend WithEvents OpenFileDialog1 As OpenFileDialog
+    Friend WithEvents FolderBrowserDialog1 As FolderBrowserDialog
+    Friend WithEvents LabBlkLine As Label
+
+    ''' <summary>
+    ''' With one As clause at the end, every name in the list gets that type; none is Object.
+    ''' </summary>
+    Dim BitMapFdUsMap,
+        BitMapFdVeMap,
+        BitMapFdWoMap,
+        BitMapFdBand As Bitmap
+
+    Dim GraphicFdUsMap,
+        GraphicFdVeMap,
+        GraphicFdWoMap As Graphics
+
+    Dim DxSpotUrl As String = "http://www.dxsummit.fi/text/dx25.html"
+
+    Dim CbAddTf, CbChgTf, CbDelTf, CbPrtTf, Tf, ValidClass, ValidSect As Boolean
+
+    ''' <summary>
+    ''' A VB array bound is the last index, so each of these arrays holds 300,001 integers, about
+    ''' 1.2 MB apiece, from the moment the form is constructed.
+    ''' </summary>
+    Dim ArrGLmapPixelX(300000) As Integer
+    Dim ArrGLmapPixelY(300000) As Integer
+    ''' <summary>
+    ''' The bound 16 gives 17 slots, indexes 0 through 16.
+    ''' </summary>
+    Dim ArrMaxColWidths(16) As Integer
+
+    Dim FdUsMapWid, FdUsMapHt,
+        FdVeMapWid, FdVeMapHt,
+        FdBcMapWid, FdBcMapHt,
+        HisLocMapDotTop, HisLocMapDotLeft, IndexOfSelectedRow,
+        ListViewColToSort, TotNumQsos, MapDotPixY, MapDotPixX, MapWid, MapHt, NumGLmapPts, NumTimerSpotSecs, NumTimerGLsecs,
+        RedDotFdUsMapTop, RedDotFdUsMapLeft, RedDotFdVeMapTop, RedDotFdVeMapLeft, RedDotFdWoMapTop, RedDotFdWoMapLeft,
+        SunDotTop, SunDotLeft, UsMapTop, UsMapLeft, UsMapWid, UsMapHt As Integer
+
+    ''' <summary>
+    ''' These strings start as Nothing, which VB's = operator treats as equal to "".
+    ''' </summary>
+    Dim ArrlSectCode4maps, BadBaOrMo,
+        BandChgBecause,
+        CbQrtExCan, ChangingRecYn, FdBandChart2Disp, FormLoading, HadFocus, ModeChgBecause,
+        PrevDisplayedDate, PrevDisplayedTime, ReportAppFolder, QrzUrl, SectionB4change,
+        SectionForDot, SectionForLogRec, TbCallPrevValue, TitleBarLine,
+        UsMap, VeMap, WoMap As String
+
+End Class

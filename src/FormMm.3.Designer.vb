@@ -1,0 +1,4 @@
+Partial Class FormMm
+    Inherits System.Windows.Forms.Form
+
+End Class

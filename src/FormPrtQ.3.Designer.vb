@@ -1,0 +1,4 @@
+Partial Class FormPrtQ
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,49 @@
+Partial Class FormSelF
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents ButtonExit As Button
+    Friend WithEvents PbNoFocus As PictureBox
+    Friend WithEvents ChkBoxCall As CheckBox
+    Friend WithEvents LabXmtr As Label
+    Friend WithEvents LabHint As Label
+    Friend WithEvents ButtonDisp As Button
+    Friend WithEvents ChkBoxUtcDt As CheckBox
+    Friend WithEvents ChkBoxUtcTime As CheckBox
+    Friend WithEvents ChkBoxLocDt As CheckBox
+    Friend WithEvents ChkBoxLocTime As CheckBox
+    Friend WithEvents ChkBoxHzip As CheckBox
+    Friend WithEvents ChkBoxHcounty As CheckBox
+    Friend WithEvents ChkBoxHcity As CheckBox
+    Friend WithEvents ChkBoxHstate As CheckBox
+    Friend WithEvents ChkBoxHstreet As CheckBox
+    Friend WithEvents ChkBoxPh As CheckBox
+    Friend WithEvents ChkBoxEmail As CheckBox
+    Friend WithEvents ChkBoxLname As CheckBox
+    Friend WithEvents ChkBoxAge As CheckBox
+    Friend WithEvents ChkBoxFname As CheckBox
+    Friend WithEvents ChkBoxMr2t As CheckBox
+    Friend WithEvents ChkBoxTr2m As CheckBox
+    Friend WithEvents ChkBoxNotes As CheckBox
+    Friend WithEvents ChkBoxXcontinent As CheckBox
+    Friend WithEvents ChkBoxXcounty As CheckBox
+    Friend WithEvents ChkBoxXcity As CheckBox
+    Friend WithEvents ChkBoxXstate As CheckBox
+    Friend WithEvents ChkBoxXcountry As CheckBox
+    Friend WithEvents ChkBoxX3rdParty As CheckBox
+    Friend WithEvents ChkBoxXlong As CheckBox
+    Friend WithEvents ChkBoxXlat As CheckBox
+    Friend WithEvents ChkBoxSota As CheckBox
+    Friend WithEvents ChkBoxXdist As CheckBox
+    Friend WithEvents ChkBoxXcqwaz As CheckBox
+    Friend WithEvents ChkBoxXitu As CheckBox
+    Friend WithEvents ChkBoxXtdT2utc As CheckBox
+    Friend WithEvents ChkBoxXtdT2m As CheckBox
+    Friend WithEvents ChkBoxXarrlSect As CheckBox
+    Friend WithEvents ChkBoxXiota As CheckBox
+    Friend WithEvents ChkBoxXcap As CheckBox
+    Friend WithEvents ChkBoxXnumHams As CheckBox
+    Friend WithEvents ChkBoxXgrid As CheckBox
+    Friend WithEvents ChkBoxYlYn As CheckBox
+    Friend WithEvents ChkBoxIrlpYn As CheckBox
+End Class
