@@ -332,4 +332,29 @@ Partial Public Class FormFd
         End Try
     End Sub
 
+    '
+    ' ##############################################################################################
+    '
+    Private Sub ListViewLog_ColumnClick(sender As Object, e As ColumnClickEventArgs) Handles ListViewLog.ColumnClick
+        Try
+            ' Called with e Nothing after the list is filled: sort on the first column.
+            Dim Col As Integer = 0
+            If e IsNot Nothing Then Col = e.Column
+            If ListViewLog.Items.Count < 2 Then Exit Sub
+            ' A second click on the same column sorts descending, a third ascending again.
+            Dim NextSort As SortOrder
+            If Col = ListViewColToSort Then
+                NextSort = SortOrder.Descending
+                ListViewColToSort = -1
+            Else
+                NextSort = SortOrder.Ascending
+                ListViewColToSort = Col
+            End If
+            ListViewLog.ListViewItemSorter = New MyOwnListViewColSort(Col, "string", NextSort)
+        Catch ex As Exception
+            Dim ExMsg As String = ex.Message.ToString
+            MessageBoxText = "FormFd  ..  ListViewLog-Column-Click" & vbCrLf & vbCrLf & ExMsg
+            CommonErrorAbortRoutine()
+        End Try
+    End Sub
 End Class

@@ -46,14 +46,9 @@ Partial Public Class FormFd
     ''' <summary>
     ''' With one As clause at the end, every name in the list gets that type; none is Object.
     ''' </summary>
-    Dim BitMapFdUsMap,
-        BitMapFdVeMap,
-        BitMapFdWoMap,
-        BitMapFdBand As Bitmap
+    Dim BitMapFdUsMap As Bitmap
 
-    Dim GraphicFdUsMap,
-        GraphicFdVeMap,
-        GraphicFdWoMap As Graphics
+    Dim GraphicFdUsMap As Graphics
 
     Dim DxSpotUrl As String = "http://www.dxsummit.fi/text/dx25.html"
 
@@ -73,19 +68,12 @@ Partial Public Class FormFd
     Dim FdUsMapWid, FdUsMapHt,
         FdVeMapWid, FdVeMapHt,
         FdBcMapWid, FdBcMapHt,
-        HisLocMapDotTop, HisLocMapDotLeft, IndexOfSelectedRow,
-        ListViewColToSort, TotNumQsos, MapDotPixY, MapDotPixX, MapWid, MapHt, NumGLmapPts, NumTimerSpotSecs, NumTimerGLsecs,
-        RedDotFdUsMapTop, RedDotFdUsMapLeft, RedDotFdVeMapTop, RedDotFdVeMapLeft, RedDotFdWoMapTop, RedDotFdWoMapLeft,
-        SunDotTop, SunDotLeft, UsMapTop, UsMapLeft, UsMapWid, UsMapHt As Integer
+        HisLocMapDotTop, HisLocMapDotLeft, ListViewColToSort, MapDotPixY, MapDotPixX, MapWid, MapHt, NumGLmapPts, SunDotTop, SunDotLeft, UsMapTop, UsMapLeft, UsMapWid, UsMapHt As Integer
 
     ''' <summary>
     ''' These strings start as Nothing, which VB's = operator treats as equal to "".
     ''' </summary>
-    Dim ArrlSectCode4maps, BadBaOrMo,
-        BandChgBecause,
-        CbQrtExCan, ChangingRecYn, FdBandChart2Disp, FormLoading, HadFocus, ModeChgBecause,
-        PrevDisplayedDate, PrevDisplayedTime, ReportAppFolder, QrzUrl, SectionB4change,
-        SectionForDot, SectionForLogRec, TbCallPrevValue, TitleBarLine,
+    Dim ArrlSectCode4maps, CbQrtExCan, FdBandChart2Disp, HadFocus, SectionB4change,
         UsMap, VeMap, WoMap As String
 
 End Class

@@ -660,4 +660,29 @@ Partial Public Class FormMm
 
     End Sub
 
+    '
+    ' ##############################################################################################
+    '
+    Private Sub ListView1_ColumnClick(sender As Object, e As ColumnClickEventArgs) Handles ListView1.ColumnClick
+        Try
+            ' Called with e Nothing after the list is filled: sort on the first column.
+            Dim Col As Integer = 0
+            If e IsNot Nothing Then Col = e.Column
+            If ListView1.Items.Count < 2 Then Exit Sub
+            ' A second click on the same column sorts descending, a third ascending again.
+            Dim NextSort As SortOrder
+            If Col = ListViewColToSort Then
+                NextSort = SortOrder.Descending
+                ListViewColToSort = -1
+            Else
+                NextSort = SortOrder.Ascending
+                ListViewColToSort = Col
+            End If
+            ListView1.ListViewItemSorter = New MyOwnListViewColSort(Col, "string", NextSort)
+        Catch ex As Exception
+            Dim ExMsg As String = ex.Message.ToString
+            MessageBoxText = "FormMm  ..  ListView1-Column-Click" & vbCrLf & vbCrLf & ExMsg
+            CommonErrorAbortRoutine()
+        End Try
+    End Sub
 End Class

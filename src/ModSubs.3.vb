@@ -6,7 +6,6 @@ Imports Microsoft.VisualBasic.ControlChars
 Partial Module ModSubs
 
 
-    Public Const CrLf0D0A As String = vbCrLf
 
 
     ''' <summary>

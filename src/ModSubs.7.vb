@@ -6,7 +6,7 @@ Imports System.Data.OleDb
 ''' GetProgramDefaultsFromOthDb return their results by setting them, and failures fill
 ''' MessageBoxText and call CommonErrorAbortRoutine.
 ''' </summary>
-Module ModSubs
+Partial Module ModSubs
 
     Public DbConnection As OleDbConnection
     Public DbDataReader As OleDbDataReader
@@ -14,8 +14,6 @@ Module ModSubs
     Public DtNow As Date
     Public DtNp1s As Date
     Public FoundDbRecords As Boolean
-    Public FullNameOfCurrentLogOpen As String
-    Public FullNameOfDocDirOthS As String
     Public LogDefDateFmt As String
     Public NowUtcDateYmd As String
     Public NowUtcTimeHm As String
@@ -24,7 +22,6 @@ Module ModSubs
     Public QrzPassword As String
     Public QrzUsername As String
     Public QrzWebSessionKey As String
-    Public SqlString As String
     Public CallEntered As String
     Public ContinentXmtrLoc As String
     Public CountryHomeLoc As String
@@ -34,20 +31,6 @@ Module ModSubs
     Public HisCall As String
     Public OperatingPortable As Boolean
     Public WpxPrefixXmtrLoc As String
-    ''' <summary>
-    ''' Arr_dpt_CallPrefix and Arr_dpt_DxccPrefix are parallel, as are the three Arr_Svct arrays,
-    ''' and ParseCallEntered reads one index across each set.
-    ''' </summary>
-    Public Arr_dpt_CallPrefix() As String
-    Public Arr_dpt_DxccPrefix() As String
-    Public Arr_Svct_DxccPrefix() As String
-    Public Arr_Svct_Country() As String
-    Public Arr_Svct_Continent() As String
-    Public MessageBoxText As String
-    Public PathToBmaDb As String
-    Public PathToQrzDb As String
-    Public PathToRacDb As String
-    Public RacQrzBmaIsPrimary As String
 
     Public Function FormatDateForUser(ByVal StrDt As String) As String
 

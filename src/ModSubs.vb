@@ -72,6 +72,7 @@ Partial Module ModSubs
     Public Const Cr0D As String = Chr(13)
     Public Const Lf0A As String = Chr(10)
     Public Const CrLf0D0A As String = Chr(13) & Chr(10)
+    Public Const NUL As String = Chr(0)
 
     Public CurrentUtcOffset As String
     Public NewTimeOffset As String
@@ -85,18 +86,8 @@ Partial Module ModSubs
 
     Public Date3p2DocDirOthSCreated As String
     Public Date3p2DocDirUcfCbCreated As String
-    Public DateDocDirUsVeDbCreated As String
-    Public DateDocDirUsDbCreated As String
-    Public DateDocDirVeDbCreated As String
-    Public DateDxCbCreated As String
     Public DateOfUsVeCbDb As String
     Public DateOfDxCbDb As String
-    Public DateProgDirDxDbCreated As String
-    Public DateProgDirUsVeDbCreated As String
-    Public DateProgDirUsDbCreated As String
-    Public DateProgDirVeDbCreated As String
-    Public DateUsCbCreated As String
-    Public DateVeCbCreated As String
 
 
     Public DefBand As String
@@ -119,22 +110,9 @@ Partial Module ModSubs
 
     Public DispPickMesBoxNumButtons As Integer
     Public DispPickMesBoxTitleBar As String
-    Public DispRestartMessage As String
 
-    Public DocDirContainsOthS As String
-    Public DocDirFor3p2ContainsOthS As String
-    Public DocDirContainsUsVeDb As String
-    Public DocDirContainsDxDb As String
     Public DocDirDateOfOthS As String
-    Public DocDirForFilesExist As String
-    Public DocDirFor3p2FilesExist As String
-    Public DocDirForImagesExist As String
-    Public DocDirForLogsExist As String
-    Public DocDirFor3p2LogsExist As String
-    Public DocDirForTextFilesExist As String
     Public DocDirFor3p2TextFilesExist As String
-    Public DocumentFolderExists As String
-    Public DocumentsFolder3p2Exists As String
 
     Public DxMapDisplayed As String
     Public DxMapToDisplay As String
@@ -288,31 +266,18 @@ Partial Module ModSubs
     Public FormMmLogToLoad As String
 
     Public FullNameOfNew4p1Log As String 'The name including full path of new V4.1 log
-    Public FullNameOfLog As String
     Public FullNameOfAdiFile As String
     Public FullNameOfAsciiFile As String
-    Public FullNameOfDocDirDxDb As String
-    Public FullNameOfDocDirUsVeDb As String
     Public FullNameOfDocDirNewDx As String
-    Public FullNameOfLast3p2LogOpened As String
     Public FullNameOfNextLogToOpen As String
-    Public FullNameOfProgDirUsVeDb As String
-    Public FullNameOfProgDirDxDb As String
-    Public FullNameOfProgDirOthS As String
-    Public FullNameOfProgDirSkelLog As String
     Public FullNameOfSkelStatDb As String
     Public FullNameOfStatDb As String
     Public FullNameOfTextFileFolder As String
     Public FullNameOfNewUsVeDb As String
 
-    Public Last3p2LogOpenedExists As String
-    Public Last4p1LogOpenedExists As String
     Public LastColSorted As Integer
     Public LastLogOpened As String
-    Public LatestVersionOfTheProgram As String
 
-    Public LogNameLongForm As String
-    Public LogNameShortForm As String
 
     Public LogToConvert As String
     Public LogDefPrevDateFmt As String
@@ -330,12 +295,7 @@ Partial Module ModSubs
     Public MapScreenHamsLoc As String
     Public MapToDispOnMapScreen As String
     Public MaxDbFieldValue As String
-    Public MessageBoxCancelButtonText As String
     Public MessageBoxForm As String
-    Public MessageBoxNoteWarnOrErr As String
-    Public MessageBoxResponse As String
-    Public MessageBoxScrollBarYn As String
-    Public MessageBoxSize As String
     Public MessageBoxTitleBar As String
     Public MessageBoxTop As Integer
     Public MessageBoxHeight As Integer
@@ -373,24 +333,12 @@ Partial Module ModSubs
     Public NumRecsInProgDirUsVeDb As Long
     Public NumRecsToConvert As Integer
 
-    Public OkYn As String
-    Public OpenLogLongName As String
-    Public OpenLogShortName As String
     Public OthsDbArraysFilledYn As String
     Public OthDbLastLogOpenedFieldIsBlank As String
     Public OthDbVerDateProgFolder As String
 
-    Public PathOf3p2DocDir As String
-    Public PathOf3p2DocFilesDir As String 'USES PATH AND SHORT FORM OF LOG
-    Public PathOf3p2DocLogsDir As String
-    Public PathOfDocDir As String
-    Public PathOfDocFilesDir As String
-    Public PathOfDocImagesDir As String
-    Public PathOfDocLogsDir As String
     Public PathOfImagesDir As String
     Public PathOfDocNewDxDir As String
-    Public PathOfDocTxtFilesDir As String
-    Public PathOfProgramDir As String
     Public PathToStatDb As String
     Public PrevDisplayedLocDate As String
     Public PrevDisplayedLocTime As String
@@ -440,11 +388,9 @@ Partial Module ModSubs
     Public StMapToDisplay As String
 
     Public DefTimeStOrDst As String
-    Public TypeOfRun As String
     Public UsStatesWorked As String
     Public VersonOfNextLogToOpen As String
     Public VeStatesWorked As String
-    Public WhatCalledConvert3p2To4p1 As String
     Public WoIslandsWorked As String
 
     Public WasStates As String

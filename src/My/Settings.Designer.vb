@@ -42,6 +42,17 @@ Namespace My
     End Class
 End Namespace
 
+Namespace My
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
+    Friend Module MySettingsProperty
+        Friend ReadOnly Property Settings() As Global.MicroLog.My.MySettings
+            Get
+                Return Global.MicroLog.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace
+
 Public Class MyOwnListViewColSort
     Implements IComparer
     Private ColToSort As Integer
