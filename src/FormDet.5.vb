@@ -481,10 +481,11 @@ Partial Public Class FormDet
 
     ''' <summary>
     ''' Windows Forms passes a HandledMouseEventArgs for the wheel. Marking it handled stops the
-    ''' wheel from scrolling a dropdown's selection and quietly changing a stored value.
+    ''' wheel from scrolling a dropdown's selection and quietly changing a stored value. Mono passes
+    ''' a plain MouseEventArgs after the combo box has already moved, so there it is left alone.
     ''' </summary>
     Private Sub ComboHomeCountry_MouseWheel(sender As Object, e As MouseEventArgs) Handles ComboHomeCountry.MouseWheel, ComboHomeState.MouseWheel, ComboHowContact.MouseWheel, ComboClass.MouseWheel, ComboContinent.MouseWheel, ComboIota.MouseWheel, ComboTypeStation.MouseWheel, ComboXmtrArrlSec.MouseWheel, ComboXmtrCountry.MouseWheel, ComboXmtrState.MouseWheel
-        CType(e, System.Windows.Forms.HandledMouseEventArgs).Handled = True
+        If TypeOf e Is HandledMouseEventArgs Then CType(e, HandledMouseEventArgs).Handled = True
     End Sub
 
     ''' <summary>

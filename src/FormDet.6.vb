@@ -432,8 +432,8 @@ Partial Public Class FormDet
     End Sub
     '
     Private Sub Panel1_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseWheel
-        Dim HandledMouseEventArgs As HandledMouseEventArgs = CType(e, HandledMouseEventArgs) ' this routine stops the equipped mouse-wheel from scrolling the page.
-        HandledMouseEventArgs.Handled = True
+        Dim HandledMouseEventArgs As HandledMouseEventArgs = TryCast(e, HandledMouseEventArgs) ' this routine stops the equipped mouse-wheel from scrolling the page.
+        If HandledMouseEventArgs IsNot Nothing Then HandledMouseEventArgs.Handled = True ' Mono passes a plain MouseEventArgs
     End Sub
     ''' <summary>
     ''' One handler serves all the text boxes. It branches on ActiveControl rather than sender, so

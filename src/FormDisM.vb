@@ -47,7 +47,7 @@ Public Class FormDisM
             End If
 
             'read the image in
-            BzChoice = PathOfImagesDir & BzChoice
+            BzChoice = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & BzChoice
             ' A missing or unreadable file throws here and is reported by the handler below.
             Dim imgMap As New Bitmap(BzChoice)
 

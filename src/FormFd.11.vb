@@ -108,7 +108,7 @@ CkModeXXX:
             If ChgFdBandYn = "Y" Then
                 ' The combo items, ArrBands and ArrBandCharts share one index. The list is filled
                 ' from ArrBandsLong in index order, so all three must stay parallel.
-                NewlySelBandChartFileNameWithExt = PathOfImagesDir & ArrBandCharts(NewlySelComboBandIndex)
+                NewlySelBandChartFileNameWithExt = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & ArrBandCharts(NewlySelComboBandIndex)
                 ' A missing or unreadable chart file throws here and ends in
                 ' CommonErrorAbortRoutine.
                 BitMapFdBand = New Bitmap(NewlySelBandChartFileNameWithExt)
@@ -339,7 +339,7 @@ exit_lab:
                 ComboMode.Enabled = False
             End If
             '  load the appropriate band graphic file image 
-            PathAndFileNameWithExt = PathOfImagesDir & ArrBandCharts(DefBandIndex)
+            PathAndFileNameWithExt = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & ArrBandCharts(DefBandIndex)
             BitMapFdBand = New Bitmap(PathAndFileNameWithExt)
             DispBandChart()
 

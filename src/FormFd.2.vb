@@ -432,7 +432,7 @@ NoMatch:
             ' DefBandIndex must be a valid index into ArrBandCharts. A bad index or a missing
             ' image file throws and goes to the abort routine.
             ImageFileName = ArrBandCharts(DefBandIndex)
-            FullPathFileName = PathOfImagesDir & ImageFileName
+            FullPathFileName = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & ImageFileName
             BitMapFdBand = New Bitmap(FullPathFileName)
             DispBandChart()
 

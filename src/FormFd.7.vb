@@ -463,7 +463,7 @@ DoneReading:
             DbConnection.Dispose()
 
             '============================================================================
-            Dim FileNameResult As String = PathOfDocTxtFilesDir & "\BandModeQsoBreakdown.txt"
+            Dim FileNameResult As String = PathOfDocTxtFilesDir & IO.Path.DirectorySeparatorChar & "BandModeQsoBreakdown.txt"
 
             ' The default folder is created first so the dialog can open on it.
             If My.Computer.FileSystem.DirectoryExists(PathOfDocTxtFilesDir) = False _
@@ -488,7 +488,7 @@ DoneReading:
 
             Refresh()
             ReportAppFolder = FolderBrowserDialog1.SelectedPath
-            FileNameResult = ReportAppFolder & "\BandModeQsoBreakdown.txt"
+            FileNameResult = ReportAppFolder & IO.Path.DirectorySeparatorChar & "BandModeQsoBreakdown.txt"
 
             ' An earlier report in the chosen folder is replaced on each run.
             If System.IO.File.Exists(FileNameResult) = True Then My.Computer.FileSystem.DeleteFile(FileNameResult)

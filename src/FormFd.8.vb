@@ -474,7 +474,7 @@ SkipToCloseDb:
             MyPath = FolderBrowserDialog1.SelectedPath
             ' Any existing DupeSheet.txt in the selected folder is deleted and rewritten on every
             ' run.
-            MyFile = MyPath & "\DupeSheet.txt"
+            MyFile = MyPath & IO.Path.DirectorySeparatorChar & "DupeSheet.txt"
             If (System.IO.File.Exists(MyFile) = True) Then
                 My.Computer.FileSystem.DeleteFile(MyFile)
             End If
@@ -701,7 +701,7 @@ SkipToCloseDb:
 CreateGotaFd:
             'go create the file in the selected folder
             Dim MyPath As String = FolderBrowserDialog1.SelectedPath
-            Dim MyFile As String = MyPath & "\GotaBonus.txt"
+            Dim MyFile As String = MyPath & IO.Path.DirectorySeparatorChar & "GotaBonus.txt"
             Dim TotalLine As String
             If (System.IO.File.Exists(MyFile) = True) Then
                 My.Computer.FileSystem.DeleteFile(MyFile)

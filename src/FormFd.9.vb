@@ -622,9 +622,9 @@ CloseTheDb:
             Dim mToRt As Integer = nToRt - (6 * FormColSpace)
             Dim n2 As Integer = ButtonRep.Top - (ChkBoxSat.Top + ChkBoxSat.Height) - (4 * FormRowSpace)
 
-            FullNameOfFdUsMap = PathOfImagesDir & "FdUsMap.jpg"
-            FullNameOfFdVeMap = PathOfImagesDir & "FdVeMap.jpg"
-            FullNameOfFdWoMap = PathOfImagesDir & "FdWoMap.jpg"
+            FullNameOfFdUsMap = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "FdUsMap.jpg"
+            FullNameOfFdVeMap = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "FdVeMap.jpg"
+            FullNameOfFdWoMap = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "FdWoMap.jpg"
 
             ' Image.FromFile throws if a map file is missing or unreadable, which ends the layout
             ' in the Catch.

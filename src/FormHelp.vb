@@ -238,7 +238,7 @@ FinishedAllLines:
             If ManualAlreadyLoaded = False Then
                 ' ============================================= relatively slow
                 '                 just do once, once per-session from disk-file
-                FullNameOfManualFile = PathOfProgramDir + "\Manual.txt"
+                FullNameOfManualFile = PathOfProgramDir + IO.Path.DirectorySeparatorChar + "Manual.txt"
                 ' If this read throws, the empty Catch hides the error and ManualAlreadyLoaded
                 ' stays False, so the next pick tries again.
                 TotalManual = System.IO.File.ReadAllText(FullNameOfManualFile)

@@ -266,7 +266,7 @@ GoPaintDxccMap:
             ' world map.
             If Arr_Md4dm_WorldCountryMapName(ixDxcc).Length < 2 Then GoTo GoPaintWoMap
             DxMapToDisplay = Arr_Md4dm_WorldCountryMapName(ixDxcc)
-            tStr1 = PathOfDocImagesDir & "\" & DxMapToDisplay
+            tStr1 = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & DxMapToDisplay
             If Not My.Computer.FileSystem.FileExists(tStr1) Then GoTo GoPaintWoMap
 
             '------------------------------------------------------------------------------
@@ -392,7 +392,7 @@ GoPaintWoMap:
             ' If the fallback file is missing, the boxes are only refreshed and keep the image
             ' they had.
             DxMapToDisplay = "DxMapAtlantis.jpg"
-            tStr1 = PathOfDocImagesDir & "\" & "DxMapAtlantis.jpg"
+            tStr1 = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "DxMapAtlantis.jpg"
             If Not My.Computer.FileSystem.FileExists(tStr1) Then GoTo GoPicBoxRefresh
 
             '------------------------------------------------------------------------------
@@ -456,7 +456,7 @@ GoPicBoxRefresh:
             '------------------------------------------------------------------------------
 GoPaintGreyLineNoRedDot:
             DxMapToDisplay = "MmGreyLineMap.jpg"
-            tStr1 = PathOfDocImagesDir & "\" & DxMapToDisplay
+            tStr1 = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & DxMapToDisplay
             If Not My.Computer.FileSystem.FileExists(tStr1) Then Exit Sub
             ' A fresh base image is loaded. The dot is added only when a call is entered and its
             ' prefix resolves.

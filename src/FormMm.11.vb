@@ -95,7 +95,7 @@ Label2ChgBoxList:
                 StMapToDisplay = Arr_Md4sm_StateMapName(IndOneA4smUsMap)
             End If
             'if  user selects QSO-ed state, provide a mall circle the gives a sub-state location
-            PathFileName = PathOfDocImagesDir & "\" & StMapToDisplay
+            PathFileName = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & StMapToDisplay
             ' A missing map file falls back rather than failing in CreateBitMapforUsMap.
             If My.Computer.FileSystem.FileExists(PathFileName) = False Then GoTo Label7SouthPole
             CreateBitMapforUsMap(PathFileName, "new") '4rx7 need to give new bitmap. else when changing call sign in FormEd get changing small circles.
@@ -473,7 +473,7 @@ Label5:
 Label7SouthPole:
             ' Fallback map for every case that cannot show a state map.
             StMapToDisplay = "UsMapSouthPole.jpg"
-            PathFileName = PathOfDocImagesDir & "\UsMapSouthPole.jpg"
+            PathFileName = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "UsMapSouthPole.jpg"
             ' If the fallback file is also missing, the boxes keep their previous images and are
             ' only refreshed.
             If My.Computer.FileSystem.FileExists(PathFileName) = False Then GoTo Label8Refresh

@@ -68,7 +68,7 @@ Ce:         ' Cursor Enter TbCall Box, and on leaving the tbCall Box
                 StMapToDisplay = Arr_Md4vesm_StateMapName(IndexOfRow)
             End If
 
-            PathAndFileToUse = PathOfDocImagesDir & "\" & StMapToDisplay
+            PathAndFileToUse = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & StMapToDisplay
             ' A missing province image also falls back to the US map.
             If My.Computer.FileSystem.FileExists(PathAndFileToUse) = False Then GoTo FinalMap
 
@@ -211,7 +211,7 @@ FinalMap:   ' have not found the state of interest, so use the United-State-Map
 
             StMapToDisplay = "UsMapSouthPole.jpg"
 
-            PathAndFileToUse = PathOfDocImagesDir & "\UsMapSouthPole.jpg"
+            PathAndFileToUse = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "UsMapSouthPole.jpg"
             ' Without the US map image the boxes are only refreshed.
             If My.Computer.FileSystem.FileExists(PathAndFileToUse) = False Then GoTo FinalMapXit
 
@@ -473,7 +473,7 @@ Showmap:
         Dim Path As String
 
         Try
-            Path = "C:\Temp\Time.txt"
+            Path = "C:\Temp" & IO.Path.DirectorySeparatorChar & "Time.txt"
             Strm = New StreamWriter(Path, True) ' append, rsther than create a new file
 
             Dim TimeNow As String

@@ -333,10 +333,10 @@ ModeComboChangeExit:
             '               Display the blowup and image files on form-mm (left and right)
             '   In case of new-install or 3p2-upgrade zap any blowUp defaults (not sure can predict anything)
             ' -----------------------------------------------------------------------------------------------------
-            BitMapAtlantis = New Bitmap(Image.FromFile(PathOfDocImagesDir & "\DxMapAtlantis.jpg"))
-            BitMapSouthPole = New Bitmap(Image.FromFile(PathOfDocImagesDir & "\UsMapSouthPole.jpg"))
-            BitMapGLMap = New Bitmap(Image.FromFile(PathOfDocImagesDir & "\MmGreyLineMap.jpg"))            ' need this one for each move of Dx from home
-            BitMapGLMapB4 = New Bitmap(Image.FromFile(PathOfDocImagesDir & "\MmGreyLineMap.jpg"))          ' Needed to generate the GL image
+            BitMapAtlantis = New Bitmap(Image.FromFile(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "DxMapAtlantis.jpg"))
+            BitMapSouthPole = New Bitmap(Image.FromFile(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "UsMapSouthPole.jpg"))
+            BitMapGLMap = New Bitmap(Image.FromFile(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmGreyLineMap.jpg"))            ' need this one for each move of Dx from home
+            BitMapGLMapB4 = New Bitmap(Image.FromFile(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmGreyLineMap.jpg"))          ' Needed to generate the GL image
 
             ' For a new user or an upgrade the saved blowup choices are replaced with Clear before
             ' DispBlowupImages reads them.
@@ -350,14 +350,14 @@ ModeComboChangeExit:
             DispBlowupImages()
 
             '---- Load the two picture boxes used to display some of the blowups with images
-            PicBoxStWk.ImageLocation = PathOfDocImagesDir & "\MmPicBoxStWrk.jpg"
-            PicBoxGrLnMap.ImageLocation = PathOfDocImagesDir & "\MmPicBoxGrLnMap.jpg"
-            PicBoxDxSpots.ImageLocation = PathOfDocImagesDir & "\MmPicBoxSpots.jpg"
-            PicBoxSun.ImageLocation = PathOfDocImagesDir & "\MmPicBoxSun.jpg"
-            PicBoxBandChart.ImageLocation = PathOfDocImagesDir & "\MmPicBoxBandCht.jpg"
-            PicBoxMap.ImageLocation = PathOfDocImagesDir & "\MmPicBoxMap.jpg"
-            PicBoxMyBooks.ImageLocation = PathOfDocImagesDir & "\MmPicBoxMyBooks.jpg"
-            PicBoxClear.ImageLocation = PathOfDocImagesDir & "\MmClearImage.jpg"                 '   mullet changes to clear image on radio timer tick
+            PicBoxStWk.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxStWrk.jpg"
+            PicBoxGrLnMap.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxGrLnMap.jpg"
+            PicBoxDxSpots.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxSpots.jpg"
+            PicBoxSun.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxSun.jpg"
+            PicBoxBandChart.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxBandCht.jpg"
+            PicBoxMap.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxMap.jpg"
+            PicBoxMyBooks.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxMyBooks.jpg"
+            PicBoxClear.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmClearImage.jpg"                 '   mullet changes to clear image on radio timer tick
 
             EnableDisableCommandButtons(False, False, False, False, True, True, True, True, "Q")
 

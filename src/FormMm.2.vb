@@ -31,7 +31,7 @@ Partial Public Class FormMm
     Private Sub BuildGreyLinePixelArrays()
 
         Try
-            Dim BitMapWork As New Bitmap(ModSubs.PathOfDocImagesDir & "\MmGreyLineMap.jpg")
+            Dim BitMapWork As New Bitmap(ModSubs.PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmGreyLineMap.jpg")
 
             '   First, calculate where the sub-solar location (longitude and latitude) is at NOW
 

@@ -243,7 +243,7 @@ Partial Public Class FormMm
             ' Any index outside 0 to 18 falls back to entry 18, so ArrBandCharts is never read
             ' outside that range.
             If XX < 0 Or XX > 18 Then XX = 18                                   '20151207
-            Dim FullNameOfDocImagesDir As String = PathOfDocImagesDir & "\" & ArrBandCharts(XX)                    '20161230
+            Dim FullNameOfDocImagesDir As String = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & ArrBandCharts(XX)                    '20161230
             Dim BitMapX As New Bitmap(FullNameOfDocImagesDir)                   '20140212
             Dim GraphicX As Graphics = Graphics.FromImage(BitMapX)              '20140212
             GraphicX.InterpolationMode = InterpolationMode.HighQualityBicubic

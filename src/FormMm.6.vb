@@ -570,7 +570,7 @@ DispDone:
             End If
 
             If LorR = "L" Then
-                Dim GreyLineMapBitmap As New Bitmap(PathOfDocImagesDir & "\" & "MmGreyLineMap.jpg")       'make bitmap of the grey line map
+                Dim GreyLineMapBitmap As New Bitmap(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmGreyLineMap.jpg")       'make bitmap of the grey line map
                 Dim GreyLineMapGraphics As Graphics = Drawing.Graphics.FromImage(GreyLineMapBitmap)
                 GreyLineMapGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
                 PicBoxLeftBlowUpInside.Image = GreyLineMapBitmap     'show map in form window
@@ -586,7 +586,7 @@ DispDone:
             End If
 
             If LorR <> "L" Then
-                Dim GreyLineMapBitmap As New Bitmap(PathOfDocImagesDir & "\" & "MmGreyLineMap.jpg")       'make bitmap of the grey line map
+                Dim GreyLineMapBitmap As New Bitmap(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmGreyLineMap.jpg")       'make bitmap of the grey line map
                 Dim GreyLineMapGraphics As Graphics = Drawing.Graphics.FromImage(GreyLineMapBitmap)
                 GreyLineMapGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
                 PicBoxRightBlowUpInside.Image = GreyLineMapBitmap     'show map in form window
@@ -658,7 +658,7 @@ DispDone:
             End If
 
             If LorR = "L" Then
-                Dim PicBoxBitmapClear As New Bitmap(PathOfDocImagesDir & "\" & "MsPicBoxClearLeft.jpg")       'make bitmap of the clear image
+                Dim PicBoxBitmapClear As New Bitmap(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MsPicBoxClearLeft.jpg")       'make bitmap of the clear image
                 Dim PicBoxGraphicsClear As Graphics = Drawing.Graphics.FromImage(PicBoxBitmapClear)
                 PicBoxGraphicsClear.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
                 PicBoxLeftBlowUpInside.Image = PicBoxBitmapClear     'show image in form window
@@ -669,7 +669,7 @@ DispDone:
             End If
 
             If LorR <> "L" Then
-                Dim PicBoxBitmapClear As New Bitmap(PathOfDocImagesDir & "\" & "MsPicBoxClearRight.jpg")       'make bitmap of the clear image
+                Dim PicBoxBitmapClear As New Bitmap(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MsPicBoxClearRight.jpg")       'make bitmap of the clear image
                 Dim PicBoxGraphicsClear As Graphics = Drawing.Graphics.FromImage(PicBoxBitmapClear)
                 PicBoxGraphicsClear.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
                 PicBoxRightBlowUpInside.Image = PicBoxBitmapClear     'show image in form window

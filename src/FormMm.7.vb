@@ -36,7 +36,7 @@ Partial Public Class FormMm
         Me.PicBoxRightBlowUpInside.Visible = True
       End If
 
-      Dim BitMapShack As New Bitmap(ModSubs.PathOfDocImagesDir & "\MmMyBooks.jpg")
+      Dim BitMapShack As New Bitmap(ModSubs.PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmMyBooks.jpg")
       Dim Gr3 As Graphics = Graphics.FromImage(BitMapShack)
       Gr3.InterpolationMode = InterpolationMode.HighQualityBicubic '.. this is the interpolation mode
 
@@ -247,7 +247,7 @@ end1:
 
       Dim ImageNoSig As Image
 
-      ImageNoSig = Image.FromFile(ModSubs.PathOfDocImagesDir & "\MmSolarNoData.jpg")
+      ImageNoSig = Image.FromFile(ModSubs.PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmSolarNoData.jpg")
 
       If LorR = "L" Then
         PicBoxLeftBlowUpInside.Image = ImageNoSig
@@ -309,13 +309,13 @@ end1:
 
       If LorR = "L" Then
         PicBoxLeftBlowUpInside.Image = BitMapSouthPole
-        ModSubs.DxMapDisplayed = ModSubs.PathOfDocImagesDir & "\UsMapSouthPole.jpg"
+        ModSubs.DxMapDisplayed = ModSubs.PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "UsMapSouthPole.jpg"
       End If
       ' Only "R" sets the right image here, while the layout steps above treat any value other
       ' than "L" as the right side.
       If LorR = "R" Then
         PicBoxRightBlowUpInside.Image = BitMapSouthPole
-        ModSubs.DxMapDisplayed = ModSubs.PathOfDocImagesDir & "\UsMapSouthPole.jpg"
+        ModSubs.DxMapDisplayed = ModSubs.PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "UsMapSouthPole.jpg"
       End If
 
       Call Me.ModifyUsMapPicBoxes("paint")
@@ -356,7 +356,7 @@ end1:
 
     Try
 
-      Dim BitMapGL As New Bitmap(ModSubs.PathOfDocImagesDir & "\MmGreyLineMap.jpg")
+      Dim BitMapGL As New Bitmap(ModSubs.PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmGreyLineMap.jpg")
 
       Dim GrGL As Graphics = Graphics.FromImage(BitMapGL)
 

@@ -988,7 +988,7 @@ NextVeRecord:   '-----
             '   create a temporary NA call db
             '   Skel call db is a copy of the db with a table layout and no data rows
             Dim NaField As String = "(Call, UniqueSysId, LicStatus) "
-            FullNameOfSkelNonActCalls = PathOfProgramDir + "\SkelNaCalls"
+            FullNameOfSkelNonActCalls = PathOfProgramDir + IO.Path.DirectorySeparatorChar + "SkelNaCalls"
             My.Computer.FileSystem.CopyFile(FullNameOfSkelNonActCalls, FullNameOfTempNaCallsDb)
             Dim NaCn As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + FullNameOfTempNaCallsDb
             Dim NaConnect As OleDb.OleDbConnection = New OleDb.OleDbConnection(NaCn)
@@ -1000,7 +1000,7 @@ NextVeRecord:   '-----
                 My.Computer.FileSystem.DeleteFile(FullNameOfHdDb)
             End If
             '   recreate the Hd db for every run because the "Skel-Hd" file may be updated.  Build the db from the "Skel-Hd" file.
-            FullNameOfSkelHdDb = PathOfProgramDir + "\SkelHd"
+            FullNameOfSkelHdDb = PathOfProgramDir + IO.Path.DirectorySeparatorChar + "SkelHd"
             My.Computer.FileSystem.CopyFile(FullNameOfSkelHdDb, FullNameOfHdDb)
             Dim CnHd As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + FullNameOfHdDb
             Dim HdConnect As OleDb.OleDbConnection = New OleDb.OleDbConnection(CnHd)
@@ -1383,7 +1383,7 @@ ConvertVeFileFromLinToWinExit:
 
             '     Skel call db is a copy of the db with a table layout and no data rows
             '     recreate the AmDb file for every run because the "Skel-Am" file may be updated.  Build the db from the "Skel-Am" file.
-            FullNameOfSkelAmDb = PathOfProgramDir + "\SkelAm"
+            FullNameOfSkelAmDb = PathOfProgramDir + IO.Path.DirectorySeparatorChar + "SkelAm"
             My.Computer.FileSystem.CopyFile(FullNameOfSkelAmDb, FullNameOfAmDb)
             Dim CnAmUs As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + FullNameOfAmDb
             Dim ConnectAmUs As OleDb.OleDbConnection = New OleDb.OleDbConnection(CnAmUs)
@@ -1595,7 +1595,7 @@ ProcExit:   '-----
     Private Sub FinishStep2()
         '   remove the "Old" db if it exists from a previous run
         Try
-            FullNameOfOldUsVeDb = PathOfDocFilesDir + "\UsVeCb-Old"
+            FullNameOfOldUsVeDb = PathOfDocFilesDir + IO.Path.DirectorySeparatorChar + "UsVeCb-Old"
             If File.Exists(FullNameOfOldUsVeDb) Then
                 My.Computer.FileSystem.DeleteFile(FullNameOfOldUsVeDb)
             End If

@@ -53,7 +53,7 @@ Partial Public Class FormPrtQ
 			Me.Refresh()
 			' The file name is fixed. A picked folder of D:\Logs gives D:\Logs\LogFile.txt, so
 			' every export to the same folder targets the same file.
-			FullNameOfAsciiFile = FolderBrowserDialog1.SelectedPath & "\" & "LogFile" & ".txt"
+			FullNameOfAsciiFile = FolderBrowserDialog1.SelectedPath & IO.Path.DirectorySeparatorChar & "LogFile" & ".txt"
 
 			If File.Exists(FullNameOfAsciiFile) Then
 

@@ -43,7 +43,7 @@ Partial Public Class FormPrtQ
             Refresh()
             ' The file name is always LogFile.adi, so a second export to the same folder always
             ' reaches the overwrite prompt.
-            FullNameOfAdiFile = FolderBrowserDialog1.SelectedPath & "\LogFile.adi"
+            FullNameOfAdiFile = FolderBrowserDialog1.SelectedPath & IO.Path.DirectorySeparatorChar & "LogFile.adi"
             If System.IO.File.Exists(FullNameOfAdiFile) Then
                 ' .. If here, the file already exists ..
                 Dim PromptForBackupFileReplace As String = FullNameOfAdiFile & ControlChars.NewLine _

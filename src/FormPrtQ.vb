@@ -90,7 +90,7 @@ Partial Public Class FormPrtQ
             ListViewLog.Refresh()
             ' The file name is fixed, so every export into the same folder replaces the same
             ' LogFile.adi.
-            FullNameOfAdiFile = FolderBrowserDialog1.SelectedPath & "\LogFile.adi"
+            FullNameOfAdiFile = FolderBrowserDialog1.SelectedPath & IO.Path.DirectorySeparatorChar & "LogFile.adi"
 
             If Not File.Exists(FullNameOfAdiFile) Then GoTo dDa1
 

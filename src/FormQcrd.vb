@@ -488,7 +488,7 @@ Public Class FormQcrd
             SumDiffsDiv2 = ControlWidthDiffs / 2
             PicBoxX.Left = TbMyCall.Left + SumDiffsDiv2
             PicBoxX.BorderStyle = BorderStyle.None
-            QcImage = PathOfImagesDir & "QslCdIm.jpg"
+            QcImage = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "QslCdIm.jpg"
             Dim MyBitmap As Bitmap = New Bitmap(QcImage)
             Dim MyGraphics As Graphics = Graphics.FromImage(MyBitmap)
             MyGraphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic

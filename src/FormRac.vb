@@ -489,7 +489,7 @@ FixTheCaption:
       PicBoxRbq.BringToFront()
       PicBoxRbq.Visible = True
 
-      Dim ImgLoc As String = PathOfImagesDir + "Bma.jpg"
+      Dim ImgLoc As String = PathOfDocImagesDir + IO.Path.DirectorySeparatorChar + "Bma.jpg"
       Dim Bmap As New Bitmap(ImgLoc)
       Dim FGph As Graphics = Graphics.FromImage(Bmap)
       FGph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
@@ -593,7 +593,7 @@ FixTheCaption:
       SafeFileName = OpenFileDialog1.SafeFileName.Trim
       FullFileName = OpenFileDialog1.FileName.Trim
 
-      Test = "Ham0\hamcall.dat"
+      Test = "Ham0" + IO.Path.DirectorySeparatorChar + "hamcall.dat"
       If FullFileName.EndsWith(Test, StringComparison.CurrentCultureIgnoreCase) = False Then GoTo ExitPoint
 
       PathToBmaDb = Replace(FullFileName, "hamcall.dat", "", , , CompareMethod.Text)
@@ -711,7 +711,7 @@ ExitPoint:
       PicBoxRbq.BringToFront()
       PicBoxRbq.Visible = True
 
-      Dim ImgLoc As String = PathOfImagesDir + "Qrz.jpg"
+      Dim ImgLoc As String = PathOfDocImagesDir + IO.Path.DirectorySeparatorChar + "Qrz.jpg"
       Dim Bmap As New Bitmap(ImgLoc)
       Dim FGph As Graphics = Graphics.FromImage(Bmap)
       FGph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
@@ -828,7 +828,7 @@ ExitPoint:
       PicBoxRbq.BringToFront()
       PicBoxRbq.Visible = True
 
-      Dim ImgLoc As String = PathOfImagesDir + "Rac.jpg"
+      Dim ImgLoc As String = PathOfDocImagesDir + IO.Path.DirectorySeparatorChar + "Rac.jpg"
       Dim Bmap As New Bitmap(ImgLoc)
       Dim FGph As Graphics = Graphics.FromImage(Bmap)
       FGph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
@@ -932,10 +932,10 @@ ExitPoint:
       SafeFileName = OpenFileDialog1.SafeFileName.Trim
       FullFileName = OpenFileDialog1.FileName.Trim
 
-      Test = "Radio Amateur Callbook\data\thedata.dat"
+      Test = "Radio Amateur Callbook" + IO.Path.DirectorySeparatorChar + "data" + IO.Path.DirectorySeparatorChar + "thedata.dat"
       If FullFileName.EndsWith(Test, StringComparison.CurrentCultureIgnoreCase) = False Then GoTo ExitPoint
 
-      PathToRacDb = Replace(FullFileName, "data\thedata.dat", "", , , CompareMethod.Text)
+      PathToRacDb = Replace(FullFileName, "data" + IO.Path.DirectorySeparatorChar + "thedata.dat", "", , , CompareMethod.Text)
 
       Call DisplayAlreadySelectedLabel()
 

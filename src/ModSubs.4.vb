@@ -207,7 +207,7 @@ ExitSub:
             FormMm.TbNotes.Refresh()
 
             'copy in a skeleton log to doc dir
-            FullNameOfNew4p1Log = PathOfDocLogsDir & "\" & "MyLog-My Log"
+            FullNameOfNew4p1Log = PathOfDocLogsDir & IO.Path.DirectorySeparatorChar & "MyLog-My Log"
             My.Computer.FileSystem.CopyFile(FullNameOfProgDirSkelLog, FullNameOfNew4p1Log)
             FullNameOfCurrentLogOpen = FullNameOfNew4p1Log
             Last4p1LogOpenedExists = "Y"

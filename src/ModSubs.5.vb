@@ -37,25 +37,25 @@ Partial Module ModSubs
             ' be found relative to where the program was started.
             PathOfProgramDir = My.Computer.FileSystem.CurrentDirectory
 
-            FullNameOfProgDirUsVeDb = PathOfProgramDir & "\UsVeCb"
-            FullNameOfProgDirDxDb = PathOfProgramDir & "\DxCb"
-            FullNameOfProgDirOthS = PathOfProgramDir & "\OthS"
-            FullNameOfProgDirSkelLog = PathOfProgramDir & "\SkelLog"
+            FullNameOfProgDirUsVeDb = PathOfProgramDir & IO.Path.DirectorySeparatorChar & "UsVeCb"
+            FullNameOfProgDirDxDb = PathOfProgramDir & IO.Path.DirectorySeparatorChar & "DxCb"
+            FullNameOfProgDirOthS = PathOfProgramDir & IO.Path.DirectorySeparatorChar & "OthS"
+            FullNameOfProgDirSkelLog = PathOfProgramDir & IO.Path.DirectorySeparatorChar & "SkelLog"
 
-            ' The 4.1 and 3.2 document trees sit at fixed absolute paths on drive C.
+            ' The 4.1 and 3.2 document trees sit at fixed paths on drive C (on Linux, folders of these names in the program folder).
             PathOfDocDir = "C:\MicroLog Files (4p1)"
-            PathOfDocFilesDir = PathOfDocDir & "\Files"
-            PathOfDocImagesDir = PathOfDocDir & "\Images"
-            PathOfDocLogsDir = PathOfDocDir & "\Logs"
-            PathOfDocTxtFilesDir = PathOfDocDir & "\TextFiles"
-            FullNameOfDocDirUsVeDb = PathOfDocFilesDir & "\UsVeCb"
-            FullNameOfDocDirDxDb = PathOfDocFilesDir & "\DxCb"
-            FullNameOfDocDirOthS = PathOfDocFilesDir & "\OthS"
+            PathOfDocFilesDir = PathOfDocDir & IO.Path.DirectorySeparatorChar & "Files"
+            PathOfDocImagesDir = PathOfDocDir & IO.Path.DirectorySeparatorChar & "Images"
+            PathOfDocLogsDir = PathOfDocDir & IO.Path.DirectorySeparatorChar & "Logs"
+            PathOfDocTxtFilesDir = PathOfDocDir & IO.Path.DirectorySeparatorChar & "TextFiles"
+            FullNameOfDocDirUsVeDb = PathOfDocFilesDir & IO.Path.DirectorySeparatorChar & "UsVeCb"
+            FullNameOfDocDirDxDb = PathOfDocFilesDir & IO.Path.DirectorySeparatorChar & "DxCb"
+            FullNameOfDocDirOthS = PathOfDocFilesDir & IO.Path.DirectorySeparatorChar & "OthS"
 
             PathOf3p2DocDir = "C:\MicroLog-Files"
-            PathOf3p2DocFilesDir = PathOf3p2DocDir & "\Files"
-            PathOf3p2DocLogsDir = PathOf3p2DocDir & "\Logs"
-            FullNameOf3p2DocDirOthS = PathOf3p2DocFilesDir & "\OthS"
+            PathOf3p2DocFilesDir = PathOf3p2DocDir & IO.Path.DirectorySeparatorChar & "Files"
+            PathOf3p2DocLogsDir = PathOf3p2DocDir & IO.Path.DirectorySeparatorChar & "Logs"
+            FullNameOf3p2DocDirOthS = PathOf3p2DocFilesDir & IO.Path.DirectorySeparatorChar & "OthS"
             ' Each pass re-probes the folders from scratch. The loop is left only by Exit Do once
             ' a TypeOfRun is chosen. A partial or unusable documents folder is moved aside and
             ' recreated before the next pass.
@@ -341,7 +341,7 @@ Check4p1Conversion:
                     ExtractLogNameFromFullName(FullNameOfLast3p2LogOpened, OpenLogLongName, OpenLogShortName)
                     ' For example, an old log named "...\Logs\Log-Field Day" becomes "C:\MicroLog
                     ' Files (4p1)\Logs\MyLog-Field Day".
-                    FullNameOfNewLog = PathOfDocLogsDir & "\MyLog-" & OpenLogShortName
+                    FullNameOfNewLog = PathOfDocLogsDir & IO.Path.DirectorySeparatorChar & "MyLog-" & OpenLogShortName
                     ' Option Compare Text makes this match case-insensitive. The old file is
                     ' deleted because CopyFile without overwrite throws when the target exists.
                     If OpenLogLongName = "Log-My Log" And My.Computer.FileSystem.FileExists(FullNameOfNewLog) Then My.Computer.FileSystem.DeleteFile(FullNameOfNewLog)
@@ -506,7 +506,7 @@ NoRecordsFound:
         End Try
     End Sub
     ''' <summary>
-    ''' The long form is the file name after the last backslash. The short form removes a leading
+    ''' The long form is the file name after the last path separator. The short form removes a leading
     ''' "Log-" or "MyLog-", matched case-insensitively. Without either prefix the short form stays
     ''' "". For example, "C:\Logs\Log-Field Day" gives "Log-Field Day" and "Field Day".
     ''' </summary>
@@ -516,10 +516,10 @@ NoRecordsFound:
         Try
             LogNameLongForm = ""
             LogNameShortForm = ""
-            ' Inputs that are too short, have no backslash past the drive, or have fewer than five
-            ' characters after the last backslash return both forms as "".
+            ' Inputs that are too short, have no separator past the drive, or have fewer than five
+            ' characters after the last separator return both forms as "".
             If FullNameOfLog.Length < 7 Then Exit Try
-            Ptr = FullNameOfLog.LastIndexOf("\")
+            Ptr = FullNameOfLog.LastIndexOf(IO.Path.DirectorySeparatorChar)
             If Ptr < 2 Then Exit Try
             If Ptr > FullNameOfLog.Length - 6 Then Exit Try
 

@@ -337,7 +337,6 @@ Partial Module ModSubs
     Public OthDbLastLogOpenedFieldIsBlank As String
     Public OthDbVerDateProgFolder As String
 
-    Public PathOfImagesDir As String
     Public PathOfDocNewDxDir As String
     Public PathToStatDb As String
     Public PrevDisplayedLocDate As String
