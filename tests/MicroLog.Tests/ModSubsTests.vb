@@ -17,4 +17,12 @@ Public Class ModSubsTests
         Assert.False(ValidDate("31/12/2023", "mm/dd/yyyy"))
     End Sub
 
+    <Fact>
+    Public Sub LogNameIsTakenAfterTheLastSeparator()
+        Dim LongForm As String = "", ShortForm As String = ""
+        ExtractLogNameFromFullName(Path.Combine("C:\MicroLog Files (4p1)", "Logs", "MyLog-Field Day"), LongForm, ShortForm)
+        Assert.Equal("MyLog-Field Day", LongForm)
+        Assert.Equal("Field Day", ShortForm)
+    End Sub
+
 End Class
