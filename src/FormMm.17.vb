@@ -350,14 +350,15 @@ ModeComboChangeExit:
             DispBlowupImages()
 
             '---- Load the two picture boxes used to display some of the blowups with images
-            PicBoxStWk.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxStWrk.jpg"
-            PicBoxGrLnMap.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxGrLnMap.jpg"
-            PicBoxDxSpots.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxSpots.jpg"
-            PicBoxSun.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxSun.jpg"
-            PicBoxBandChart.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxBandCht.jpg"
-            PicBoxMap.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxMap.jpg"
-            PicBoxMyBooks.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxMyBooks.jpg"
-            PicBoxClear.ImageLocation = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmClearImage.jpg"                 '   mullet changes to clear image on radio timer tick
+            ' Load reads the file at once; Mono's ImageLocation takes the path as a web address.
+            PicBoxStWk.Load(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxStWrk.jpg")
+            PicBoxGrLnMap.Load(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxGrLnMap.jpg")
+            PicBoxDxSpots.Load(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxSpots.jpg")
+            PicBoxSun.Load(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxSun.jpg")
+            PicBoxBandChart.Load(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxBandCht.jpg")
+            PicBoxMap.Load(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxMap.jpg")
+            PicBoxMyBooks.Load(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmPicBoxMyBooks.jpg")
+            PicBoxClear.Load(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmClearImage.jpg")                 '   mullet changes to clear image on radio timer tick
 
             EnableDisableCommandButtons(False, False, False, False, True, True, True, True, "Q")
 
