@@ -2,7 +2,7 @@ Public Class HelpTests
 
     <Fact>
     Public Sub EveryHelpTopicHasItsSectionInTheManual()
-        PathOfProgramDir = Directory.GetCurrentDirectory()
+        PathOfProgramDir = ProgramDir
         FormWidth = 1000 : FormHeight = 700 : ScrWidRatio = 1 : ScrHtRatio = 1
         Dim F As New FormHelp
         F.Show()
