@@ -37,7 +37,7 @@ Partial Public Class FormPrtQ
 				' Rooting at the Desktop leaves the whole folder tree open to the user.
 				' SelectedPath only sets where the dialog starts.
 				.RootFolder = Environment.SpecialFolder.Desktop
-				.SelectedPath = "C:\MicroLog Files (4p1)\TextFiles"
+				.SelectedPath = "C:\MicroLog Files (4p1)" & IO.Path.DirectorySeparatorChar & "TextFiles"
 			End With
 
 			Dim Result As DialogResult = FolderBrowserDialog1.ShowDialog()

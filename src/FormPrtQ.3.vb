@@ -26,7 +26,7 @@ Partial Public Class FormPrtQ
 
             ' .. Some initializations
             PromptMessage = "  Select the folder where you want to save the (LoTW) file"
-            PromptTitleBar = "C:\MicroLog Files (4p1)\TextFiles"
+            PromptTitleBar = "C:\MicroLog Files (4p1)" & IO.Path.DirectorySeparatorChar & "TextFiles"
             With FolderBrowserDialog1
                 .Description = PromptMessage
                 .RootFolder = Environment.SpecialFolder.Desktop
