@@ -21,6 +21,7 @@ Partial Public Class FormDet
             CityXmtrLoc = TempCityXmtrLoc
             CountyXmtrLoc = TempCountyXmtrLoc
             StateCodeXmtrLoc = TempStateCodeXmtrLoc
+            StateNameXmtrLoc = TempStateNameXmtrLoc
             SpecEventStYn = TempSpecEventStYn
             DxPedYn = TempDxPedYn
             CountryXmtrLoc = TempCountryXmtrLoc

@@ -489,6 +489,21 @@ Partial Public Class FormDet
     End Sub
 
     ''' <summary>
+    ''' The buttons, flag boxes and dropdowns tell apart by ActiveControl which one the user chose.
+    ''' Mono leaves ActiveControl on TbTop when a text box's LostFocus handler selects it while
+    ''' one of these takes the focus, so it is set here to the control that has the focus.
+    ''' </summary>
+    Private Sub ButtonPost_GotFocus(sender As Object, e As EventArgs) Handles ButtonPost.GotFocus, ButtonExit.GotFocus,
+            CheckBox3rdPartyYn.GotFocus, CheckBoxYL.GotFocus, CheckBoxMobile.GotFocus, CheckBoxQrp.GotFocus, CheckBoxQsoConfirmed.GotFocus,
+            CheckBoxConfReq.GotFocus, CheckBoxQslRcvd.GotFocus, CheckBoxQslSent.GotFocus, CheckBoxIrlp.GotFocus, CheckBoxEcho.GotFocus,
+            CheckBoxMyQrp.GotFocus, CheckBoxVanCall.GotFocus, CheckBoxQbLotw.GotFocus, CheckBoxQbBur.GotFocus, CheckBoxQbEqsl.GotFocus,
+            CheckBoxDxPed.GotFocus, CheckBoxSpecEvent.GotFocus, CheckBoxSat.GotFocus, CheckBoxQbDirect.GotFocus,
+            ComboClass.GotFocus, ComboContinent.GotFocus, ComboHomeCountry.GotFocus, ComboHomeState.GotFocus, ComboHowContact.GotFocus,
+            ComboIota.GotFocus, ComboTypeStation.GotFocus, ComboXmtrArrlSec.GotFocus, ComboXmtrCountry.GotFocus, ComboXmtrState.GotFocus
+        If ActiveControl IsNot sender Then ActiveControl = CType(sender, Control)
+    End Sub
+
+    ''' <summary>
     ''' Enter is turned into a Tab so focus moves along the TabIndex order set in SetTabOrder.
     ''' </summary>
     Private Sub FormDet_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown

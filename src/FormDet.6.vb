@@ -443,6 +443,9 @@ Partial Public Class FormDet
         '
         Try
             Dim PrevFocus As String
+            ' Mono leaves ActiveControl on TbTop when the LostFocus handler selects it while this
+            ' box takes the focus; the branches here and the key filter read ActiveControl.
+            If ActiveControl IsNot sender Then ActiveControl = CType(sender, Control)
             ' Boxes without a branch here leave the title bar showing the last hint given, and
             ' only HadFocus is updated.
             If ActiveControl.Name = "TbFirstName" Then
