@@ -155,6 +155,7 @@ Partial Public Class FormMm
                     End If
                 End If '' Canada
 
+                StateCodeFm = StateCodeHomeLoc.Trim
                 If StateCodeFm.Length = 2 Then '  state code is 2 characters long
                     IndexOfRowXinArrayX(Arr_Svst_StateCode, StateCodeFm, ArrIndex)
                     If ArrIndex >= 0 Then
@@ -222,8 +223,10 @@ Partial Public Class FormMm
                                 LongitudeXmtrLoc = ""
                                 LatLongFm = Arr_Svst_Latitude(ArrIndex)
                                 ValidateLatLong("Lat", LatLongFm)
+                                If LatitudeXmtrLoc = "" And LatLongFm <> "" Then LatitudeXmtrLoc = LatLongFm.Trim
                                 LatLongFm = Arr_Svst_Longitude(ArrIndex)
                                 ValidateLatLong("Long", LatLongFm)
+                                If LongitudeXmtrLoc = "" And LatLongFm <> "" Then LongitudeXmtrLoc = LatLongFm.Trim
                                 If LatitudeXmtrLoc = "" Then LongitudeXmtrLoc = ""  '' assure that both are empty
                                 If LongitudeXmtrLoc = "" Then LatitudeXmtrLoc = ""  '' assure that both are empty
                                 If LatitudeXmtrLoc = "" Then
@@ -268,8 +271,10 @@ Partial Public Class FormMm
                             LongitudeXmtrLoc = ""
                             LatLongFm = Arr_Svct_Latitude(ArrIndex)
                             ValidateLatLong("Lat", LatLongFm)
+                            If LatitudeXmtrLoc = "" And LatLongFm <> "" Then LatitudeXmtrLoc = LatLongFm.Trim
                             LatLongFm = Arr_Svct_Longitude(ArrIndex)
                             ValidateLatLong("Long", LatLongFm)
+                            If LongitudeXmtrLoc = "" And LatLongFm <> "" Then LongitudeXmtrLoc = LatLongFm.Trim
                             If LatitudeXmtrLoc = "" Then LongitudeXmtrLoc = ""  '' assure that both are empty
                             If LongitudeXmtrLoc = "" Then LatitudeXmtrLoc = ""  '' assure that both are empty
                             If LatitudeXmtrLoc = "" Then
