@@ -365,7 +365,7 @@ GoPaintDxccMap:
                     GraphicDxMap.FillEllipse(System.Drawing.Brushes.Red, tRedDotCntryLeft, tRedDotCntryTop, tDiameter, tDiameter)
                 End If
                 If RedDotDxMapCntryTop > 0 And RedDotDxMapCntryLeft > 0 Then
-                    If NumCountiesWorked > 0 Then
+                    If NumCountriesWorked > 0 Then
                         Call IndexOfRowXinArrayX(ArrCountriesWorked, DxccPrefixXmtrLoc, ix2)
                         If ix2 >= 0 Then
                             GraphicDxMap.FillEllipse(System.Drawing.Brushes.Blue, tRedDotCntryLeft + 10, tRedDotCntryTop + 9, 18, 18)
