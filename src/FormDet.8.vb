@@ -83,8 +83,11 @@ Partial Public Class FormDet
                     TempLatitudeXmtrLoc = TempStringX
                     TbLat.Text = TempStringX
                 End If
-                ' This is called whether the latitude was accepted or cleared.
-                CalcBearingAndDist(TempLatitudeXmtrLoc, TempLongitudeXmtrLoc, TempStringX, TempStringX)
+                ' This is called whether the latitude was accepted or cleared. The result goes to the
+                ' Temp copies, and the contact's own values stay until the post copies them back.
+                Dim HoldBearing As String = BearingXmtrLoc, HoldDistance As String = DistanceXmtrLoc
+                CalcBearingAndDist(TempLatitudeXmtrLoc, TempLongitudeXmtrLoc, TempBearingXmtrLoc, TempDistanceXmtrLoc)
+                BearingXmtrLoc = HoldBearing : DistanceXmtrLoc = HoldDistance
                 TbTop.Select()
 
             ElseIf HadFocus = "TbLong" Then
