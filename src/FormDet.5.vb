@@ -489,9 +489,9 @@ Partial Public Class FormDet
     End Sub
 
     ''' <summary>
-    ''' The buttons, flag boxes and dropdowns tell apart by ActiveControl which one the user chose.
-    ''' Mono leaves ActiveControl on TbTop when a text box's LostFocus handler selects it while
-    ''' one of these takes the focus, so it is set here to the control that has the focus.
+    ''' The post and exit buttons, flag boxes and dropdowns read ActiveControl to learn which one the
+    ''' user chose. Mono leaves ActiveControl on TbTop when a text box's LostFocus handler selects it
+    ''' while one of these takes the focus, so it is set here to the control that has the focus.
     ''' </summary>
     Private Sub ButtonPost_GotFocus(sender As Object, e As EventArgs) Handles ButtonPost.GotFocus, ButtonExit.GotFocus,
             CheckBox3rdPartyYn.GotFocus, CheckBoxYL.GotFocus, CheckBoxMobile.GotFocus, CheckBoxQrp.GotFocus, CheckBoxQsoConfirmed.GotFocus,
