@@ -340,7 +340,7 @@ ModeComboChangeExit:
 
             ' For a new user or an upgrade the saved blowup choices are replaced with Clear before
             ' DispBlowupImages reads them.
-            If TypeOfRun = "New-User" Or TypeOfRun = "Upgrade-From-3p2" Then
+            If TypeOfRun = "New-User" Or TypeOfRun = "Upgrade-From-Old-Program" Then
                 LogDefMmLeftBlowupImage = "Clear"
                 LogDefMmRightBlowupImage = "Clear"
             End If

@@ -177,6 +177,7 @@ Partial Class FormOthr
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(9.0!, 20.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(204, Byte), Integer), CType(CType(229, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(660, 510)
         Me.Controls.Add(Me.ButtonDispCountries)
         Me.Controls.Add(Me.ButtonDispGridMaps)

@@ -368,7 +368,10 @@ L1:
 
                 MyStrng2 = ""
                 If MyStrng1 = "" Then
-                    ' no contest records in this log (since no contest fields)
+                    ' no contest records in this log (since no contest fields), so no field-day
+                    ' values are left over from the record before
+                    FdHisClass = "" : FdHisSect = "" : FdMyClass = "" : FdMySect = "" : FdMyReptToHim = ""
+                    FdGotaOp = "" : FdSat = "" : FdNatPow = "" : FdBand = "" : FdFreq = "" : FdMode = ""
                 Else
                     ' break up the old format contest values and recreate to ADIF 3.2 format !!!
                     '---------------------------------------------------------------------------------------

@@ -348,7 +348,7 @@ Check4p1Conversion:
                     ' A log already in 4.1 format is copied without conversion.
                     If LogVerNum = "4.1" Then
                         My.Computer.FileSystem.CopyFile(FullNameOfLast3p2LogOpened, FullNameOfNewLog)
-                        FullNameOfLog = FullNameOfLast3p2LogOpened
+                        FullNameOfLog = FullNameOfNewLog
                         UpdateTheProgramDefaultsTable("FullNameOfLog")
                         TypeOfRun = "Upgrade-From-Old-Program"
                         Exit Do

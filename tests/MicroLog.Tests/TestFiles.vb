@@ -18,4 +18,28 @@ Module TestFiles
         Next
         Return Dir
     End Function
+
+    ''' <summary>
+    ''' Makes an SQLite file from SQL text, as the build makes the program's database files.
+    ''' </summary>
+    Public Sub MakeDbFile(DbFile As String, Sql As String)
+        Using Con As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & DbFile & ";Version=3")
+            Con.Open()
+            Using Cmd As New Mono.Data.Sqlite.SqliteCommand(Sql, Con)
+                Cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Reads one value of the first row that an SQL query answers.
+    ''' </summary>
+    Public Function DbValue(DbFile As String, Sql As String) As String
+        Using Con As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & DbFile & ";Version=3")
+            Con.Open()
+            Using Cmd As New Mono.Data.Sqlite.SqliteCommand(Sql, Con)
+                Return Convert.ToString(Cmd.ExecuteScalar())
+            End Using
+        End Using
+    End Function
 End Module
