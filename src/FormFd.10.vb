@@ -172,7 +172,7 @@ Partial Public Class FormFd
             'load the Log record variables.
 
             HisCall = CallEntered
-            ArrlSectCodeXmtrLoc = FdHisSect
+            ArrlSectCodeXmtrLoc = TempFdHisSect
 
 
             If ChkBoxSat.CheckState = CheckState.Checked Then
@@ -185,7 +185,7 @@ Partial Public Class FormFd
             AcRecValFreq = TempFdFreq
             AcRecValMode = TempFdMode
 
-            ReptHis2me = FdHisClass & " " & FdHisSect
+            ReptHis2me = TempFdHisClass & " " & TempFdHisSect
             ReptMe2him = TempFdMyReptToHim
 
 

@@ -450,7 +450,7 @@ Partial Public Class FormFd
 
             DetermineTheSectons()
 
-            FdHisSect = ArrlSectCodeXmtrLoc
+            TempFdHisSect = ArrlSectCodeXmtrLoc
             TbSection.Text = ArrlSectCodeXmtrLoc
 
             DispNameAddrInContactBox()
@@ -535,7 +535,7 @@ Partial Public Class FormFd
 
 
                 ArrlSectCodeXmtrLoc = "DX"
-                FdHisSect = ArrlSectCodeXmtrLoc
+                TempFdHisSect = ArrlSectCodeXmtrLoc
                 TbSection.Text = ArrlSectCodeXmtrLoc
                 ArrlSectCode4maps = ""
 

@@ -344,11 +344,11 @@ ReturnPoint:
                 ' (case-insensitive under Option Compare Text) and has both my class and my
                 ' section filled in.
                 If Not QsoBand = DefBand Or
-                   Not QsoMode = DefMode Then Exit While
+                   Not QsoMode = DefMode Then Continue While
                 FdMyClass = DbDataReader.Item("FdMyClass").ToString.Trim
                 FdMySec = DbDataReader.Item("FdMySect").ToString.Trim
                 If FdMyClass = "" Or
-                   FdMySec = "" Then Exit While
+                   FdMySec = "" Then Continue While
                 ' The reader and connection are closed before jumping, so the warning dialog is
                 ' shown with no connection open.
                 If DbDataReader.IsClosed = False Then DbDataReader.Close()
