@@ -92,7 +92,7 @@ Partial Public Class FormFd
             ' On an invalid date, nothing below runs, so the stored UTC and local date and time
             ' keep their earlier values.
             If ValidDate(EnteredDate, ParsedEnteredDateFmt) = False Then
-                TbUtcDate.Text = PrevDisplayedUtcDate
+                TbUtcDate.Text = PrevDisplayedDate
                 Text = "  Field-Day  Module"
                 Exit Sub
             End If
@@ -150,7 +150,7 @@ Partial Public Class FormFd
 
             ' On an invalid time, the stored UTC and local values are left as they were.
             If ValidTime(EnteredTime) = False Then
-                TbUtcTime.Text = PrevDisplayedUtcTime
+                TbUtcTime.Text = PrevDisplayedTime
                 Me.Text = "  Field-Day  Module"
                 Exit Sub
             End If
