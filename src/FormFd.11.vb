@@ -211,12 +211,6 @@ exit_lab:
     End Sub
     Private Sub FormFd_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Dim CtrlSetTextBoxStr As String
-        Dim MapUsBitMap As Bitmap = New Bitmap(PicBoxUsMap.Image)
-        Dim GrafUsMap As Graphics = Graphics.FromImage(MapUsBitMap)
-        Dim MapVeBitMap As Bitmap = New Bitmap(PicBoxVeMap.Image)
-        Dim GrafVeMap As Graphics = Graphics.FromImage(MapVeBitMap)
-        Dim MapWoBitMap As Bitmap = New Bitmap(PicBoxWoMap.Image)
-        Dim GrafWoMap As Graphics = Graphics.FromImage(MapWoBitMap)
         Dim PressedKeyChar As Char
         Dim CtrlS_Held_Down_Yn As Boolean
         Dim AltGrS_Held_Down_Yn As Boolean

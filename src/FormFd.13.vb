@@ -604,8 +604,8 @@ Partial Public Class FormFd
 
             ' Only the in-memory default changes here; this handler writes nothing to the log
             ' defaults table.
-            FdDefFreq = TbFreq.Text.Trim
-            TbFreq.Text = FdDefFreq
+            DefFreq = TbFreq.Text.Trim
+            TbFreq.Text = DefFreq
 
         Catch ex As Exception
             Dim ErStr As String = ex.Message.ToString
