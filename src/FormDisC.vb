@@ -386,7 +386,6 @@ Public Class FormDisC
             ' if first call after new listview, use default sort order ..
             If FormLoading = True Then
                 ColumnID = 0
-                If RadButIota.Checked = True Then ColumnID = 1 ' iota code
                 NewSortOrder = SortOrder.Ascending
                 LastColSorted = -1 ' i.e. not yet sorted
                 FormLoading = False

@@ -52,23 +52,23 @@ Public Class FormDisM
             Dim imgMap As New Bitmap(BzChoice)
 
             'determine scaling to be used and set the size of the image box
-            If imgMap.Height > MapAreaHt Then 'image height exceeds the map area height -- max out the height
+            If imgMap.Height > MapAreaHt And imgMap.Height * MapAreaWid >= imgMap.Width * MapAreaHt Then 'image height exceeds the map area height -- max out the height
                 PicBoxMap.Top = MapAreaTop
                 PicBoxMap.Height = MapAreaHt
                 ' In VB the / operator divides in floating point even for integers, so the
                 ' fraction is not cut to zero.
                 PicScaleFraction = MapAreaHt / imgMap.Height
-                aPicWid = CInt(MapAreaWid * PicScaleFraction)
+                aPicWid = CInt(imgMap.Width * PicScaleFraction)
                 Dim Adj As Integer = CInt((MapAreaWid - aPicWid) / 2)
                 PicBoxMap.Left = MapAreaLeft + Adj
                 PicBoxMap.Width = aPicWid
             Else
-                ' Reached only when the image height already fits the map area.
+                ' Reached when the image height fits the map area or the image is wider in proportion.
                 If imgMap.Width > MapAreaWid Then 'image width exceeds the map area width -- max out the width
                     PicBoxMap.Left = MapAreaLeft
                     PicBoxMap.Width = MapAreaWid
                     PicScaleFraction = MapAreaWid / imgMap.Width
-                    aPicHt = CInt(MapAreaHt * PicScaleFraction)
+                    aPicHt = CInt(imgMap.Height * PicScaleFraction)
                     Dim Adj = CInt((MapAreaHt - aPicHt) / 2)
                     PicBoxMap.Top = MapAreaTop + Adj
                     PicBoxMap.Height = aPicHt
