@@ -22,11 +22,9 @@ Partial Public Class FormSelF
     Private InitializingTheForm As Boolean
     Private ListViewBoxHasColumns As Boolean
     ''' <summary>
-    ''' Arrays declared without bounds stay Nothing until ReDim sizes them. Reading an element or
-    ''' Length before that throws NullReferenceException, and a plain ReDim discards earlier
-    ''' contents unless Preserve is used.
+    ''' Element n holds the width of ListView column n - 1, for up to 99 columns.
     ''' </summary>
-    Private ArrMaxColWidths() As Integer
+    Private ArrMaxColWidths(99) As Integer
     Private ListViewColToSort As Integer
     ''' <summary>
     ''' PrtHdr is Nothing until assigned. Joining it with &amp; treats Nothing as an empty string,

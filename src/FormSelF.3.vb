@@ -21,6 +21,7 @@ Partial Public Class FormSelF
         Try
             ' The form's bounds are set first from the shared FormTop, FormLeft, FormWidth and
             ' FormHeight values, because the panel width below is derived from Me.Width.
+            Me.AutoSize = False
             Me.Top = FormTop
             Me.Left = FormLeft
             Me.Width = FormWidth

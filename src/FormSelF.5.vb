@@ -7,13 +7,12 @@ Partial Public Class FormSelF
     ''' Column names in their order before the user moved any columns. A name's position here is the
     ''' subitem index its data is read from when printing.
     ''' </summary>
-    Dim ArrColNameB4Chg() As String
+    Dim ArrColNameB4Chg(98) As String
 
     ''' <summary>
-    ''' Lines handed to the printer. Indices 0 to 50 are written, so it has to be allocated with at
-    ''' least 51 entries before printing starts.
+    ''' Lines handed to the printer, indices 0 to 50.
     ''' </summary>
-    Dim ArrPrtLine() As String
+    Dim ArrPrtLine(50) As String
 
     ''' <summary>
     ''' Printing stops at once unless this is at least 1.
