@@ -533,7 +533,6 @@ Partial Class FormPrtQ
         '
         Me.ComboTask.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboTask.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboTask.DropDownWidth = 80
         Me.ComboTask.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboTask.FormattingEnabled = True
         Me.ComboTask.Items.AddRange(New Object() {" choose a task", " export the selected records to an (adi) file", " export the selected records to an (ascii) text file", " export the selected records to an (LoTW) file", " flag the selected records as qsl sent or received", " print mailing labels for the selected records", " print qsl cards for the selected records", " print qsl labels for the selected records", " set printer margins for labels"})

@@ -733,7 +733,6 @@ WindDown:
             If CourierFontExists = True Then MLfontX = New Font(Font97, Fontsz97)
             PrintDocumentX.Dispose()
             ReturnCode = "Other-Print-Mail-Labs"
-            ButtonExit_Click(Nothing, Nothing)
 
         Catch ex As Exception
             Dim ExMsg As String = ex.Message.ToString

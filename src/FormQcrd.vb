@@ -895,12 +895,9 @@ Public Class FormQcrd
                 UpdateTheLogDefaultsTable(FullNameOfCurrentLogOpen)
                 ReDoLogDefaultRec = False
             End If
-            ' The tag set by the print button is left alone; any other exit reports
-            ' "Other-FormPrtQ".
-            If ReturningToFormMmFrom = "Other-Print-Qsl-Cards" Then
-            Else
-                ReturningToFormMmFrom = "Other-FormPrtQ"
-            End If
+            ' FormMm closes this form only on this tag, printed or not. FormPrtQ was closed when
+            ' this form loaded.
+            ReturningToFormMmFrom = "Other-Print-Qsl-Cards"
             ' FormMm is shown before this form hides, so a window is always visible, and is then
             ' told it has been returned to.
             FormMm.Show()
@@ -1053,9 +1050,6 @@ Public Class FormQcrd
             EnableDisableButtons("on")
             LabDone.Text = "finished"
 
-            ' This tag makes ButtonExit_Click keep "Other-Print-Qsl-Cards" instead of replacing
-            ' it.
-            ReturningToFormMmFrom = "Other-Print-Qsl-Cards"
             ' After printing, the screen closes itself through the exit path, which also saves any
             ' changed card fields.
             ButtonExit_Click(Nothing, Nothing)
