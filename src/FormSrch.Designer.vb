@@ -170,7 +170,6 @@ Partial Class FormSrch
         '
         Me.ComboState.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboState.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboState.DropDownWidth = 80
         Me.ComboState.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboState.FormattingEnabled = True
         Me.ComboState.Location = New System.Drawing.Point(234, 180)
@@ -266,7 +265,6 @@ Partial Class FormSrch
         '
         Me.ComboTypeStation.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboTypeStation.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboTypeStation.DropDownWidth = 80
         Me.ComboTypeStation.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboTypeStation.FormattingEnabled = True
         Me.ComboTypeStation.Items.AddRange(New Object() {"", "club", "individual", "military", "RACES"})
@@ -390,7 +388,6 @@ Partial Class FormSrch
         '
         Me.ComboClass.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboClass.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboClass.DropDownWidth = 80
         Me.ComboClass.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboClass.FormattingEnabled = True
         Me.ComboClass.Items.AddRange(New Object() {"", "Novice", "Tech", "Tech Plus", "General", "Advanced", "Extra", "VE basic", "VE 5 wpm", "VE 12 wpm", "VE advanced", "VE basic-honors"})
@@ -406,7 +403,6 @@ Partial Class FormSrch
         '
         Me.ComboCountry.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboCountry.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboCountry.DropDownWidth = 80
         Me.ComboCountry.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboCountry.FormattingEnabled = True
         Me.ComboCountry.Location = New System.Drawing.Point(234, 252)

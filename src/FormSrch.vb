@@ -929,6 +929,7 @@ Bypass:
             If TestText = "" Then Exit Sub
 
             ' -----------------------------------------------
+            Dim OrigStateCode As String = StateCode    ' Save the state code.
             If Country = "Alaska" Then StateCode = "AK"
             ' Alaska and Hawaii are listed as countries of their own. Picking one supplies its
             ' state code, so the state criterion matches as well. DisplayUsVeRecords does the
@@ -944,6 +945,7 @@ Bypass:
             Else
                 DisplayDxRecords()
             End If
+            StateCode = OrigStateCode
 
             ' -----------------------------------------------
             TestText = "records found  "
