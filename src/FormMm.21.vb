@@ -692,42 +692,6 @@ Partial Public Class FormMm
                         Exit For
                     End If
                 Next        ' next input byte character
-
-                For XX = 0 To 31
-                    RigContCommPortInputByteArr(XX) = 0
-                Next
-                RigContCommPortInputByteArr(0) = &H49
-                RigContCommPortInputByteArr(1) = &H46
-                RigContCommPortInputByteArr(2) = &H30
-                RigContCommPortInputByteArr(3) = &H30
-                RigContCommPortInputByteArr(4) = &H30
-                RigContCommPortInputByteArr(5) = &H30
-                RigContCommPortInputByteArr(6) = &H31
-                RigContCommPortInputByteArr(7) = &H34
-                RigContCommPortInputByteArr(8) = &H31
-                RigContCommPortInputByteArr(9) = &H32
-                RigContCommPortInputByteArr(10) = &H33
-                RigContCommPortInputByteArr(11) = &H34
-                RigContCommPortInputByteArr(12) = &H35
-                RigContCommPortInputByteArr(13) = &H30
-                RigContCommPortInputByteArr(14) = &H30
-                RigContCommPortInputByteArr(15) = &H30
-                RigContCommPortInputByteArr(16) = &H30
-                RigContCommPortInputByteArr(17) = &H30
-                RigContCommPortInputByteArr(18) = &H30
-                RigContCommPortInputByteArr(19) = &H30
-                RigContCommPortInputByteArr(20) = &H30
-                RigContCommPortInputByteArr(21) = &H33
-                RigContCommPortInputByteArr(22) = &H30
-                RigContCommPortInputByteArr(23) = &H30
-                RigContCommPortInputByteArr(24) = &H30
-                RigContCommPortInputByteArr(25) = &H30
-                RigContCommPortInputByteArr(26) = &H30
-                RigContCommPortInputByteArr(27) = &H3B
-
-                RigContNumBytesRcvdFromRadio = 28
-                FoundEndOfStringYN = True
-
             End If
 
             If RigContRigType = "Yaesu  FTdx-5000" Then

@@ -1228,13 +1228,6 @@ RestoreText:
 
             If RigContRigType = "YAESU  FTDX-101" Then
                 RigContNumBytesRcvdFromRadio = 0
-                '  make up a good Yaesu FTdx-101 input string and put it into the input comm port buffer
-                '  FA 000014130000 ..00  (frequency)   3 0 0     (band)     00 00 00 0 0     (mode)  0 0 0 0 0 0
-                '                  ..SS      ..in
-                '  Reminder: Characters = 8-bit bytes = (0-255) =  letters, non-printable characters, stuff to draw boxes
-                Dim StrSS As String
-                Dim CharSS As Char
-                Dim ByteSS As Integer
                 For Idx As Integer = 0 To 27
                     TempRadioByte = RcCommPort.ReadByte()
                     RigContCommPortInputByteArr(Idx) = TempRadioByte
@@ -1244,50 +1237,6 @@ RestoreText:
                         Exit For
                     End If
                 Next
-                '  zero-out the preparation for the next standard input string
-                For Idx As Integer = 0 To 31
-                    RigContCommPortInputByteArr(Idx) = 0
-                Next
-                RigContCommPortInputByteArr(0) = 73   '  "I"
-                '  FA frequency line  ..  frequency in Hz
-                RigContCommPortInputByteArr(1) = 70   '  "F"
-                RigContCommPortInputByteArr(2) = 48   '  "0"
-                RigContCommPortInputByteArr(3) = 48   '  "0"
-                RigContCommPortInputByteArr(4) = 48   '  "0"
-                RigContCommPortInputByteArr(5) = 48   '  "0"
-                RigContCommPortInputByteArr(6) = 49   '  "1"
-                RigContCommPortInputByteArr(7) = 52   '  "4"
-                StrSS = TimeOfDay.ToString("ss").Substring(0, 1)
-                CharSS = StrSS
-                ByteSS = Convert.ToByte(CharSS)
-                RigContCommPortInputByteArr(8) = CType(ByteSS, Byte)     '  (S - 1)
-                StrSS = TimeOfDay.ToString("ss").Substring(1, 1)
-                CharSS = StrSS
-                ByteSS = Convert.ToByte(CharSS)
-                RigContCommPortInputByteArr(9) = CType(ByteSS, Byte)     '  (S - 2)
-                RigContCommPortInputByteArr(10) = 51   '  "3"
-                RigContCommPortInputByteArr(11) = 52   '  "4"
-                RigContCommPortInputByteArr(12) = 53   '  "5"       
-                '  "0"
-                RigContCommPortInputByteArr(13) = 48
-                RigContCommPortInputByteArr(14) = 48
-                RigContCommPortInputByteArr(15) = 48
-                RigContCommPortInputByteArr(16) = 48
-                RigContCommPortInputByteArr(17) = 48
-                RigContCommPortInputByteArr(18) = 48
-                RigContCommPortInputByteArr(19) = 48
-                RigContCommPortInputByteArr(20) = 48
-                RigContCommPortInputByteArr(21) = 51   '  "3"       
-                '  "0"
-                RigContCommPortInputByteArr(22) = 48
-                RigContCommPortInputByteArr(23) = 48
-                RigContCommPortInputByteArr(24) = 48
-                RigContCommPortInputByteArr(25) = 48
-                RigContCommPortInputByteArr(26) = 48
-                '  ;
-                RigContCommPortInputByteArr(27) = 59
-                RigContNumBytesRcvdFromRadio = 28
-                EndStringFound = True
             End If
 
             If RigContRigType = "Yaesu  FTdx-5000" Then

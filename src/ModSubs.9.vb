@@ -376,6 +376,7 @@ Partial Module ModSubs
                         BytesHexStr = BytesHexStr & CpDataByte.ToString & " "
 
                         CpDataStategeeHex = Hex(CpDataByte)
+                        If CpDataStategeeHex.Length < 2 Then CpDataStategeeHex = "0" & CpDataStategeeHex
                         CpBytesStr = CpBytesStr & CpDataStategeeHex & " "
 
                     Next II

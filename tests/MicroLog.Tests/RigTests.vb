@@ -1,0 +1,169 @@
+<CollectionDefinition("Rig", DisableParallelization:=True)>
+Public Class RigCollection
+End Class
+
+''' <summary>
+''' Rig control: the reply layouts ModSubs.9.vb reads for each radio family, and FormRigI's polling
+''' round over a pty pair (socat) against the stand-in radio of stubs/rig.
+''' </summary>
+<Collection("Rig")>
+Public Class RigTests
+    Implements IDisposable
+
+    Private ReadOnly LineDir As String = Path.Combine(Path.GetTempPath(), "microlog-rig-" & Guid.NewGuid.ToString("N"))
+    Private ReadOnly Started As New List(Of Process)
+    Private ReadOnly OldDir As String = Environment.CurrentDirectory
+
+    Public Sub New()
+        ' The band and mode tables FillStateNameEtcArrays fills at start.
+        Dim Bands() As String = {"2200 m", "630 m", "160 m", "80 m", "60 m", "40 m", "30 m", "20 m", "17 m", "15 m",
+                                 "12 m", "10 m", "6 m", "2 m", "1.25 m", "70 cm", "33 cm", "23 cm", "other"}
+        Dim Modes() As String = {"phone", "cw", "digital", "rtty", "video", "am", "amtor", "atv", "data", "dmr", "dstar",
+                                 "echolink", "eme", "fm", "fsk31", "fsk441", "ft4", "ft8", "image", "irlp", "jt65", "jt6m",
+                                 "mt63", "packet", "pactor", "psk31", "psk63", "sstv", "other"}
+        NumberOfBands = Bands.Length
+        NumberOfModes = Modes.Length
+        For J As Integer = 0 To Bands.Length - 1
+            ArrBands(J) = Bands(J)
+            ArrBandCharts(J) = ""
+        Next
+        Modes.CopyTo(ArrModes, 0)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RcCommPort.Close()
+        RcCommPort.Dispose()
+        RcCommPort = New IO.Ports.SerialPort
+        Environment.CurrentDirectory = OldDir
+        For Each P As Process In Started
+            If Not P.HasExited Then P.Kill()
+            P.WaitForExit()
+        Next
+        If Directory.Exists(LineDir) Then Directory.Delete(LineDir, True)
+    End Sub
+
+    ''' <summary>
+    ''' Puts a reply into the input buffer as the polling loops leave it: "AA BB .." is hex bytes,
+    ''' anything else is text with "\r" for a carriage return.
+    ''' </summary>
+    Private Shared Sub Received(ByVal Reply As String)
+        Dim Bytes() As Byte
+        If Text.RegularExpressions.Regex.IsMatch(Reply, "^[0-9A-F]{2}( [0-9A-F]{2})*$") Then
+            Bytes = Reply.Split(" "c).Select(Function(B) Convert.ToByte(B, 16)).ToArray
+        Else
+            Bytes = Text.Encoding.ASCII.GetBytes(Reply.Replace("\r", vbCr))
+        End If
+        For I As Integer = 0 To 1999
+            RigContCommPortInputByteArr(I) = If(I < Bytes.Length, Bytes(I), CByte(255))
+        Next
+        RigContNumBytesRcvdFromRadio = Bytes.Length
+    End Sub
+
+    <Theory>
+    <InlineData("Icom", "FE FE E0 94 03 00 50 03 14 00 FD", "14.035.000", "20 m", "")>
+    <InlineData("Kenwood", "FA00003573000;", "3.573.000", "80 m", "")>
+    <InlineData("TenTec Orion", "@AF07030000\r", "7.030.000", "40 m", "")>
+    <InlineData("Yaesu  FT-897-D", "01 40 35 00 02", "14,035,000", "20 m", "cw")>
+    <InlineData("Yaesu  FT-1000-MP", "00 00 55 73 00 00 00 00 00 00 00 00 00 00 00 00 00", "3,500,000", "80 m", "phone")>
+    <InlineData("Yaesu  FTdx-101", "IF001021074000+000000500000;", "21.074.000", "15 m", "am")>
+    <InlineData("Yaesu  FTdx-5000", "IF00107030000+000000300000;", "7.030.000", "40 m", "cw")>
+    Public Sub FrequencyReplyOfEachRadioGivesFrequencyAndBand(RigType As String, Reply As String, Freq As String, Band As String, Mode As String)
+        RigContRigType = RigType
+        Received(Reply)
+        Dim RcFreq As String = "", RcMode As String = "", RcBand As String = "", RcBandIndex As Integer = -1
+        RigContExtractFreqFromCpData(RcFreq, RcMode, RcBand, RcBandIndex)
+        Assert.Equal(Freq, RcFreq)
+        Assert.Equal(Band, RcBand)
+        Assert.Equal(Band, ArrBands(RcBandIndex))
+        Assert.Equal(Mode, RcMode)
+    End Sub
+
+    <Theory>
+    <InlineData("Icom", "FE FE E0 94 04 03 01 FD", "cw")>
+    <InlineData("Kenwood", "MD2;", "phone")>
+    <InlineData("TenTec Orion", "@RMM5\r", "fm")>
+    Public Sub ModeReplyGivesTheLogsMode(RigType As String, Reply As String, Mode As String)
+        RigContRigType = RigType
+        Received(Reply)
+        Dim RcMode As String = "", RcModeIndex As Integer = -1
+        RigContExtractModeFromCpData(RcMode, RcModeIndex)
+        Assert.Equal(Mode, RcMode)
+        Assert.Equal(Mode, ArrModes(RcModeIndex))
+    End Sub
+
+    <Fact>
+    Public Sub ReplyOutsideTheRadiosRangeLeavesBandAlone()
+        ' The Orion covers 1 to 30 MHz only.
+        RigContRigType = "TenTec Orion"
+        Received("@AF50100000\r")
+        Dim RcFreq As String = "x", RcMode As String = "", RcBand As String = "40 m", RcBandIndex As Integer = 5
+        RigContExtractFreqFromCpData(RcFreq, RcMode, RcBand, RcBandIndex)
+        Assert.Equal("", RcFreq)
+        Assert.Equal("40 m", RcBand)
+        Assert.Equal(5, RcBandIndex)
+    End Sub
+
+    ''' <summary>
+    ''' A socat pty pair with one end linked as COM7 in a folder made the current directory; with
+    ''' RadioArgs, the stand-in radio plays on the other end.
+    ''' </summary>
+    Private Sub StartLine(ByVal RadioArgs As String)
+        Directory.CreateDirectory(LineDir)
+        Dim Com As String = Path.Combine(LineDir, "COM7"), Radio As String = Path.Combine(LineDir, "radio")
+        Start("socat", "pty,raw,echo=0,link=" & Com & " pty,raw,echo=0,link=" & Radio)
+        Dim Until As Date = Now.AddSeconds(10)
+        Do Until File.Exists(Com) And File.Exists(Radio) Or Now > Until
+            Threading.Thread.Sleep(50)
+        Loop
+        If RadioArgs IsNot Nothing Then
+            Dim Exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "RigStandIn.exe")
+            ' Its first line says it has the line open.
+            Start("mono", Exe & " " & Radio & " " & RadioArgs).StandardOutput.ReadLine()
+        End If
+        Environment.CurrentDirectory = LineDir
+    End Sub
+
+    Private Function Start(ByVal Program As String, ByVal Args As String) As Process
+        Dim Info As New ProcessStartInfo(Program, Args) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim P As Process = Process.Start(Info)
+        Started.Add(P)
+        Return P
+    End Function
+
+    Private Shared Function PollOnce(ByVal RigType As String, ByVal Addr As String) As FormRigI
+        RigContRigType = RigType
+        RigContCommPort = "COM7"
+        RigContBaudRate = "9600"
+        RigContParity = "None"
+        RigContDataBits = "8"
+        RigContStopBits = "1"
+        RigContRigAddr = Addr
+        Dim Form As New FormRigI
+        Form.RadButEnable.Checked = True
+        GetType(FormRigI).GetMethod("TimerOneSec_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, {Nothing, EventArgs.Empty})
+        Return Form
+    End Function
+
+    <Theory>
+    <InlineData("Icom", "5E", "icom:5E 14035000 cw", "14.035.000  (20 m)", "cw")>
+    <InlineData("Kenwood", "", "kenwood 7030000 lsb", "7.030.000  (40 m)", "phone")>
+    <InlineData("Yaesu  FTdx-101", "", "ftdx101 21074000 usb", "21.074.000  (15 m)", "phone")>
+    Public Sub RigInterfaceTestShowsTheRadiosFrequencyAndMode(RigType As String, Addr As String, RadioArgs As String, Freq As String, Mode As String)
+        StartLine(RadioArgs)
+        Using Form As FormRigI = PollOnce(RigType, Addr)
+            Assert.Equal(Freq, Form.LabFreq.Text)
+            Assert.Equal(Mode, Form.LabMode.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RigInterfaceTestWithNoRadioOnThePortSaysNoResponse()
+        StartLine(Nothing)
+        Using Form As FormRigI = PollOnce("Kenwood", "")
+            Assert.True(RcCommPort.IsOpen)
+            Assert.Equal("no response", Form.LabFreq.Text)
+            Assert.Equal("no response", Form.LabMode.Text)
+        End Using
+    End Sub
+
+End Class
