@@ -1,12 +1,7 @@
-<CollectionDefinition("Rig", DisableParallelization:=True)>
-Public Class RigCollection
-End Class
-
 ''' <summary>
 ''' Rig control: the reply layouts ModSubs.9.vb reads for each radio family, and FormRigI's polling
 ''' round over a pty pair (socat) against the stand-in radio of stubs/rig.
 ''' </summary>
-<Collection("Rig")>
 Public Class RigTests
     Implements IDisposable
 
