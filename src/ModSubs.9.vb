@@ -355,7 +355,7 @@ Partial Module ModSubs
                     If CpDataStategee = "4" Then RcMode = "am"
                     If CpDataStategee = "8" Or CpDataStategee = "88" Then RcMode = "fm"
                     If CpDataStategee = "A" Then RcMode = "digital"
-                    If CpDataStategee = "C" Then RcMode = "pkt"    '(pkt-fm)
+                    If CpDataStategee = "C" Then RcMode = "packet"    '(pkt-fm)
 
                 Case "Yaesu  FT-1000-MP"
 
@@ -417,7 +417,7 @@ Partial Module ModSubs
                     If Upper4bits = 3 Then RcMode = "am"
                     If Upper4bits = 4 Then RcMode = "fm"
                     If Upper4bits = 5 Then RcMode = "rtty"
-                    If Upper4bits = 6 Then RcMode = "pkt"
+                    If Upper4bits = 6 Then RcMode = "packet"
 
                 Case "Yaesu  FTdx-101"
 
@@ -510,14 +510,14 @@ Partial Module ModSubs
                     If CpDataStategee = "5" Then RcMode = "am"
                     If CpDataStategee = "6" Then RcMode = "rtty"
                     If CpDataStategee = "7" Then RcMode = "cw"
-                    If CpDataStategee = "8" Then RcMode = "pkt"          'Data-L is now pkt
+                    If CpDataStategee = "8" Then RcMode = "packet"          'Data-L is now pkt
                     If CpDataStategee = "9" Then RcMode = "rtty"
-                    If CpDataStategee = "A" Then RcMode = "pkt"          'Data-FM is now pkt  (pkt-fm)
+                    If CpDataStategee = "A" Then RcMode = "packet"          'Data-FM is now pkt  (pkt-fm)
                     If CpDataStategee = "B" Then RcMode = "fm"
-                    If CpDataStategee = "C" Then RcMode = "pkt"          'Data-U is now pkt
+                    If CpDataStategee = "C" Then RcMode = "packet"          'Data-U is now pkt
                     If CpDataStategee = "D" Then RcMode = "am"
-                    If CpDataStategee = "E" Then RcMode = "pkt"
-                    If CpDataStategee = "F" Then RcMode = "pkt"
+                    If CpDataStategee = "E" Then RcMode = "packet"
+                    If CpDataStategee = "F" Then RcMode = "packet"
 
                 Case "Yaesu  FTdx-5000"
 
@@ -603,11 +603,11 @@ Partial Module ModSubs
                     If CpDataStategee = "5" Then RcMode = "am"
                     If CpDataStategee = "6" Then RcMode = "rtty"
                     If CpDataStategee = "7" Then RcMode = "cw"
-                    If CpDataStategee = "8" Then RcMode = "pkt"          'Data-L is now pkt
+                    If CpDataStategee = "8" Then RcMode = "packet"          'Data-L is now pkt
                     If CpDataStategee = "9" Then RcMode = "rtty"
-                    If CpDataStategee = "A" Then RcMode = "pkt"          'Data-FM is now pkt  (pkt-fm)
+                    If CpDataStategee = "A" Then RcMode = "packet"          'Data-FM is now pkt  (pkt-fm)
                     If CpDataStategee = "B" Then RcMode = "fm"
-                    If CpDataStategee = "C" Then RcMode = "pkt"          'Data-U is now pkt
+                    If CpDataStategee = "C" Then RcMode = "packet"          'Data-U is now pkt
             End Select
 
         Catch ex As Exception

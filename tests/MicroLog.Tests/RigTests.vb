@@ -60,7 +60,7 @@ Public Class RigTests
     <InlineData("TenTec Orion", "@AF07030000\r", "7.030.000", "40 m", "")>
     <InlineData("Yaesu  FT-897-D", "01 40 35 00 02", "14,035,000", "20 m", "cw")>
     <InlineData("Yaesu  FT-1000-MP", "00 00 55 73 00 00 00 00 00 00 00 00 00 00 00 00 00", "3,500,000", "80 m", "phone")>
-    <InlineData("Yaesu  FTdx-101", "IF001021074000+000000500000;", "21.074.000", "15 m", "am")>
+    <InlineData("Yaesu  FTdx-101", "IF001021074000+000000C00000;", "21.074.000", "15 m", "packet")>
     <InlineData("Yaesu  FTdx-5000", "IF00107030000+000000300000;", "7.030.000", "40 m", "cw")>
     Public Sub FrequencyReplyOfEachRadioGivesFrequencyAndBand(RigType As String, Reply As String, Freq As String, Band As String, Mode As String)
         RigContRigType = RigType
