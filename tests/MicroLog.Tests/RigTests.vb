@@ -10,19 +10,9 @@ Public Class RigTests
     Private ReadOnly OldDir As String = Environment.CurrentDirectory
 
     Public Sub New()
-        ' The band and mode tables FillStateNameEtcArrays fills at start.
-        Dim Bands() As String = {"2200 m", "630 m", "160 m", "80 m", "60 m", "40 m", "30 m", "20 m", "17 m", "15 m",
-                                 "12 m", "10 m", "6 m", "2 m", "1.25 m", "70 cm", "33 cm", "23 cm", "other"}
-        Dim Modes() As String = {"phone", "cw", "digital", "rtty", "video", "am", "amtor", "atv", "data", "dmr", "dstar",
-                                 "echolink", "eme", "fm", "fsk31", "fsk441", "ft4", "ft8", "image", "irlp", "jt65", "jt6m",
-                                 "mt63", "packet", "pactor", "psk31", "psk63", "sstv", "other"}
-        NumberOfBands = Bands.Length
-        NumberOfModes = Modes.Length
-        For J As Integer = 0 To Bands.Length - 1
-            ArrBands(J) = Bands(J)
-            ArrBandCharts(J) = ""
-        Next
-        Modes.CopyTo(ArrModes, 0)
+        ' The band and mode tables the replies are looked up in.
+        FullNameOfDocDirOthS = Path.Combine(ScratchDirWith("OthS"), "OthS")
+        FillStateNameEtcArrays()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -96,6 +86,20 @@ Public Class RigTests
         Assert.Equal("", RcFreq)
         Assert.Equal("40 m", RcBand)
         Assert.Equal(5, RcBandIndex)
+    End Sub
+
+    <Fact>
+    Public Sub RigSettingsComeBackFromTheLogButDisabled()
+        Dim Log As String = Path.Combine(ScratchDirWith("SkelLog"), "SkelLog")
+        LatestVersionOfTheProgram = "4.1"
+        ReadTheLogDefaultsRecord(Log)
+        LogDefRigContFields = "~Icom~COM3~9600~None~8~1~94~Y"
+        UpdateTheLogDefaultsTable(Log)
+        RigContRigType = "" : RigContCommPort = "" : RigContRigAddr = "" : RigContEnabledYn = "Y"
+        ReadTheLogDefaultsRecord(Log)
+        Assert.Equal({"Icom", "COM3", "9600", "None", "8", "1", "94"},
+                     {RigContRigType, RigContCommPort, RigContBaudRate, RigContParity, RigContDataBits, RigContStopBits, RigContRigAddr})
+        Assert.Equal("N", RigContEnabledYn)
     End Sub
 
     ''' <summary>
