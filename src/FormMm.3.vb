@@ -411,7 +411,7 @@ L_8:
                 End If
 L_7:
 
-                If HisClass.Trim <> "" Then
+                If HisClass.Trim = "" Then
                     WorkString = RacDbFieldArray(7)
                     If WorkString <> "" Then
                         DecodeHisClass("Code", WorkString1, WorkString, X)
