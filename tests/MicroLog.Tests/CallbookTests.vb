@@ -54,7 +54,7 @@ Public Class CallbookTests
     <Fact>
     Public Sub HamCallGivesTheRecordOfAFoundCall()
         PathToBmaDb = Folder("Ham0", "hamcall.dat", "HAMCALL 1",
-            "G3XYZ|2=a|4=peter|6=brown|9=leeds|13=19850301|20=g4qsl|27=12345")
+            "G3XYZ|2=a|3=I|4=peter|6=brown|9=leeds|13=19850301|20=g4qsl|27=12345")
         Run("GetHamsRecFromBmaCbDb", "G3XYZ")
         Assert.Equal("Y", RecInBmaDbYn)
         Assert.Equal({"G3XYZ", "A", "Peter", "Brown", "Leeds", "19850301", "G4QSL"},
