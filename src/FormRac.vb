@@ -1158,6 +1158,7 @@ PuErMsg:
 
   Private Sub TbLoginUn_GotFocus(sender As Object, e As EventArgs) Handles TbLoginUn.GotFocus, TbLoginPw.GotFocus
 
+    HadFocus = CType(sender, TextBox).Name
     Dim LbTx As String = "Enter the user name and password you use to access the QRZ website."
     LabLoginHd.Text = LbTx
     LabLoginHd.BackColor = Color.LightYellow
