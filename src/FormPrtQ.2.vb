@@ -37,7 +37,7 @@ Partial Public Class FormPrtQ
 				' Rooting at the Desktop leaves the whole folder tree open to the user.
 				' SelectedPath only sets where the dialog starts.
 				.RootFolder = Environment.SpecialFolder.Desktop
-				.SelectedPath = "C:\MicroLog Files (4p1)\TextFiles"
+				.SelectedPath = "C:\MicroLog Files (4p1)" & IO.Path.DirectorySeparatorChar & "TextFiles"
 			End With
 
 			Dim Result As DialogResult = FolderBrowserDialog1.ShowDialog()
@@ -53,7 +53,7 @@ Partial Public Class FormPrtQ
 			Me.Refresh()
 			' The file name is fixed. A picked folder of D:\Logs gives D:\Logs\LogFile.txt, so
 			' every export to the same folder targets the same file.
-			FullNameOfAsciiFile = FolderBrowserDialog1.SelectedPath & "\" & "LogFile" & ".txt"
+			FullNameOfAsciiFile = FolderBrowserDialog1.SelectedPath & IO.Path.DirectorySeparatorChar & "LogFile" & ".txt"
 
 			If File.Exists(FullNameOfAsciiFile) Then
 

@@ -26,7 +26,7 @@ Partial Public Class FormPrtQ
 
             ' .. Some initializations
             PromptMessage = "  Select the folder where you want to save the (LoTW) file"
-            PromptTitleBar = "C:\MicroLog Files (4p1)\TextFiles"
+            PromptTitleBar = "C:\MicroLog Files (4p1)" & IO.Path.DirectorySeparatorChar & "TextFiles"
             With FolderBrowserDialog1
                 .Description = PromptMessage
                 .RootFolder = Environment.SpecialFolder.Desktop
@@ -43,7 +43,7 @@ Partial Public Class FormPrtQ
             Refresh()
             ' The file name is always LogFile.adi, so a second export to the same folder always
             ' reaches the overwrite prompt.
-            FullNameOfAdiFile = FolderBrowserDialog1.SelectedPath & "\LogFile.adi"
+            FullNameOfAdiFile = FolderBrowserDialog1.SelectedPath & IO.Path.DirectorySeparatorChar & "LogFile.adi"
             If System.IO.File.Exists(FullNameOfAdiFile) Then
                 ' .. If here, the file already exists ..
                 Dim PromptForBackupFileReplace As String = FullNameOfAdiFile & ControlChars.NewLine _
