@@ -619,7 +619,7 @@ ExitPoint:
       Dim CdVa As Integer
       Dim SgInd As Integer
 
-      If ReturnCode = "" Then ReturningToFormMmFrom = "Other"
+      If ReturnCode = "" Then ReturningToFormMmFrom = "Other-RacBmQrz"
       If ReturnCode <> "" Then ReturningToFormMmFrom = "Other-RacBmQrz"
 
       SgInd = ButtonExit.Text.IndexOf("remove", StringComparison.CurrentCultureIgnoreCase)
@@ -1158,6 +1158,7 @@ PuErMsg:
 
   Private Sub TbLoginUn_GotFocus(sender As Object, e As EventArgs) Handles TbLoginUn.GotFocus, TbLoginPw.GotFocus
 
+    HadFocus = CType(sender, TextBox).Name
     Dim LbTx As String = "Enter the user name and password you use to access the QRZ website."
     LabLoginHd.Text = LbTx
     LabLoginHd.BackColor = Color.LightYellow
