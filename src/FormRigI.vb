@@ -16,7 +16,7 @@ Public Class FormRigI
     ''' </summary>
     Dim PrevRadAdr As String
     ''' <summary>
-    ''' True for Yaesu types, which get no separate mode read; their band comes back with the
+    ''' True for Yaesu types, which get no separate mode read; their mode comes back with the
     ''' frequency.
     ''' </summary>
     Dim SkipMode As Boolean
@@ -66,6 +66,8 @@ Public Class FormRigI
             Dim BandIn As String = ""
             Dim FreqInError As Integer = -1
 
+            ' The arguments go in the order frequency, mode, band: BandIn receives the mode and
+            ' ModeIn the band, so LabFreq shows the band beside the frequency.
             RigContExtractFreqFromCpData(FreqIn, BandIn, ModeIn, FreqInError)
 
             If FreqIn.Length < 1 Then
@@ -77,7 +79,7 @@ Public Class FormRigI
                 ' A blank frequency with no mode would show only "()", so the label is cleared
                 ' instead.
                 If LabFreq.Text.Trim = "()" Then LabFreq.Text = ""
-                ' Yaesu types get no mode read, so LabMode shows the band returned with the
+                ' Yaesu types get no mode read, so LabMode shows the mode returned with the
                 ' frequency.
                 If SkipMode Then
                     LabMode.Text = BandIn
