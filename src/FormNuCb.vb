@@ -1006,7 +1006,6 @@ NextVeRecord:   '-----
             Dim HdConnect As OleDb.OleDbConnection = New OleDb.OleDbConnection(CnHd)
             HdConnect.Open()
 
-            FullNameOfHdDatFile = FullNameOfUsVeDownloadDir + "HD.DAT"
             Dim TfpHd As New FileIO.TextFieldParser(FullNameOfHdDatFile)
             '
             NumRecsRead = 0
@@ -2103,6 +2102,13 @@ ProcExit:   '-----
             FullNameOfEnDatFile = FullNameOfUsVeDownloadDir + "EN.DAT"
             FullNameOfAmDatFile = FullNameOfUsVeDownloadDir + "AM.DAT"
             FullNameOfHdDatFile = FullNameOfUsVeDownloadDir + "HD.DAT"
+            ' The folder's own spelling of each name, as Linux names differ by case (e.g. EN.dat).
+            For Each Found As String In Directory.GetFiles(FullNameOfUsVeDownloadDir)
+                If Path.GetFileName(Found) = "amateur.txt" Then FullNameOfAmateurTxt = Found
+                If Path.GetFileName(Found) = "EN.DAT" Then FullNameOfEnDatFile = Found
+                If Path.GetFileName(Found) = "AM.DAT" Then FullNameOfAmDatFile = Found
+                If Path.GetFileName(Found) = "HD.DAT" Then FullNameOfHdDatFile = Found
+            Next
             '-----
             Ok1 = True
             'if both or Canada is being rebuilt, amateur.txt must exist
