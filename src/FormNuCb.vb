@@ -308,7 +308,7 @@ ProcExit:   '-----
             If Math.Abs(flat) >= 90 Then UsZcLat = ""
             '
             Dim UsZcLong As String = ReaderUsZc("Longitude").ToString.Trim()
-            flong = CSng(UsZcLat)
+            flong = CSng(UsZcLong)
             If Math.Abs(flong) >= 180 Then UsZcLong = ""
             '
             If UsZcLat = "" Then UsZcLong = ""
@@ -885,7 +885,7 @@ VeAddressDone:  '-----
                 If Math.Abs(VeLatitude) >= 90 Then UsZcLat = ""
                 '
                 UsZcLong = ReaderUsZcDb("Longitude").ToString.Trim()
-                VeLongitude = CSng(UsZcLat)
+                VeLongitude = CSng(UsZcLong)
                 If Math.Abs(VeLongitude) >= 180 Then UsZcLong = ""
                 '
                 If UsZcLat = "" Then UsZcLong = ""
