@@ -16,7 +16,7 @@ Public Class FormRigI
     ''' </summary>
     Dim PrevRadAdr As String
     ''' <summary>
-    ''' True for Yaesu types, which get no separate mode read; their band comes back with the
+    ''' True for Yaesu types, which get no separate mode read; their mode comes back with the
     ''' frequency.
     ''' </summary>
     Dim SkipMode As Boolean
@@ -66,6 +66,8 @@ Public Class FormRigI
             Dim BandIn As String = ""
             Dim FreqInError As Integer = -1
 
+            ' The arguments go in the order frequency, mode, band: BandIn receives the mode and
+            ' ModeIn the band, so LabFreq shows the band beside the frequency.
             RigContExtractFreqFromCpData(FreqIn, BandIn, ModeIn, FreqInError)
 
             If FreqIn.Length < 1 Then
@@ -77,7 +79,7 @@ Public Class FormRigI
                 ' A blank frequency with no mode would show only "()", so the label is cleared
                 ' instead.
                 If LabFreq.Text.Trim = "()" Then LabFreq.Text = ""
-                ' Yaesu types get no mode read, so LabMode shows the band returned with the
+                ' Yaesu types get no mode read, so LabMode shows the mode returned with the
                 ' frequency.
                 If SkipMode Then
                     LabMode.Text = BandIn
@@ -1228,13 +1230,6 @@ RestoreText:
 
             If RigContRigType = "YAESU  FTDX-101" Then
                 RigContNumBytesRcvdFromRadio = 0
-                '  make up a good Yaesu FTdx-101 input string and put it into the input comm port buffer
-                '  FA 000014130000 ..00  (frequency)   3 0 0     (band)     00 00 00 0 0     (mode)  0 0 0 0 0 0
-                '                  ..SS      ..in
-                '  Reminder: Characters = 8-bit bytes = (0-255) =  letters, non-printable characters, stuff to draw boxes
-                Dim StrSS As String
-                Dim CharSS As Char
-                Dim ByteSS As Integer
                 For Idx As Integer = 0 To 27
                     TempRadioByte = RcCommPort.ReadByte()
                     RigContCommPortInputByteArr(Idx) = TempRadioByte
@@ -1244,50 +1239,6 @@ RestoreText:
                         Exit For
                     End If
                 Next
-                '  zero-out the preparation for the next standard input string
-                For Idx As Integer = 0 To 31
-                    RigContCommPortInputByteArr(Idx) = 0
-                Next
-                RigContCommPortInputByteArr(0) = 73   '  "I"
-                '  FA frequency line  ..  frequency in Hz
-                RigContCommPortInputByteArr(1) = 70   '  "F"
-                RigContCommPortInputByteArr(2) = 48   '  "0"
-                RigContCommPortInputByteArr(3) = 48   '  "0"
-                RigContCommPortInputByteArr(4) = 48   '  "0"
-                RigContCommPortInputByteArr(5) = 48   '  "0"
-                RigContCommPortInputByteArr(6) = 49   '  "1"
-                RigContCommPortInputByteArr(7) = 52   '  "4"
-                StrSS = TimeOfDay.ToString("ss").Substring(0, 1)
-                CharSS = StrSS
-                ByteSS = Convert.ToByte(CharSS)
-                RigContCommPortInputByteArr(8) = CType(ByteSS, Byte)     '  (S - 1)
-                StrSS = TimeOfDay.ToString("ss").Substring(1, 1)
-                CharSS = StrSS
-                ByteSS = Convert.ToByte(CharSS)
-                RigContCommPortInputByteArr(9) = CType(ByteSS, Byte)     '  (S - 2)
-                RigContCommPortInputByteArr(10) = 51   '  "3"
-                RigContCommPortInputByteArr(11) = 52   '  "4"
-                RigContCommPortInputByteArr(12) = 53   '  "5"       
-                '  "0"
-                RigContCommPortInputByteArr(13) = 48
-                RigContCommPortInputByteArr(14) = 48
-                RigContCommPortInputByteArr(15) = 48
-                RigContCommPortInputByteArr(16) = 48
-                RigContCommPortInputByteArr(17) = 48
-                RigContCommPortInputByteArr(18) = 48
-                RigContCommPortInputByteArr(19) = 48
-                RigContCommPortInputByteArr(20) = 48
-                RigContCommPortInputByteArr(21) = 51   '  "3"       
-                '  "0"
-                RigContCommPortInputByteArr(22) = 48
-                RigContCommPortInputByteArr(23) = 48
-                RigContCommPortInputByteArr(24) = 48
-                RigContCommPortInputByteArr(25) = 48
-                RigContCommPortInputByteArr(26) = 48
-                '  ;
-                RigContCommPortInputByteArr(27) = 59
-                RigContNumBytesRcvdFromRadio = 28
-                EndStringFound = True
             End If
 
             If RigContRigType = "Yaesu  FTdx-5000" Then
