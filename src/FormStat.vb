@@ -282,7 +282,7 @@ Public Class FormStat
                 Common_Value3 = ""
                 '
                 If AwardIndex = 0 Then
-                    Common_Value = DbDataReader("TenTenNumber")
+                    Common_Value = Val(DbDataReader("TenTenNumber").ToString)
                     If Common_Value < 1 Then GoTo GetNextDbHamLogRecord
                     Common_Value3 = CStr(Common_Value).Trim
                     ' Zero-padded to 6 digits so the ascending string sort of the list views also
@@ -346,7 +346,7 @@ Public Class FormStat
                 End If
                 '
                 If AwardIndex = 7 Then
-                    Common_Value = DbDataReader("FistNumber")
+                    Common_Value = Val(DbDataReader("FistNumber").ToString)
                     If Common_Value < 1 Then GoTo GetNextDbHamLogRecord
                     Common_Value3 = CStr(Common_Value).Trim
                     Do Until Common_Value3.Length = 6
@@ -377,7 +377,7 @@ Public Class FormStat
                 End If
                 '
                 If AwardIndex = 11 Then
-                    Common_Value = DbDataReader("QcwaNumber")
+                    Common_Value = Val(DbDataReader("QcwaNumber").ToString)
                     If Common_Value < 1 Then GoTo GetNextDbHamLogRecord
                     Common_Value3 = CStr(Common_Value).Trim
                     Do Until Common_Value3.Length = 6
