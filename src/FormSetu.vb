@@ -388,9 +388,9 @@ Public Class FormSetu
             ' Both boxes and globals are cleared first. A call that is too short, has another
             ' first letter, or has no record ends with both left empty.
             TbMyLat.Text = ""
-            MyLatitude = ""
+            DefMyLatitude = ""
             TbMyLong.Text = ""
-            MyLongitude = ""
+            DefMyLongitude = ""
 
             ' must have a valid US CALL SIGN
 
@@ -417,14 +417,14 @@ Public Class FormSetu
                                     Dim BigString As String
                                     '-----------------------
                                     BigString = DbDataReader.Item("Latitude").ToString.ToUpper
-                                    ConvertLatLongTo4p1Format("Lat", BigString, 999, MyLatitude)
-                                    ValidateLatLong("Lat", MyLatitude)
-                                    TbMyLat.Text = MyLatitude.Trim
+                                    ConvertLatLongTo4p1Format("Lat", BigString, 999, DefMyLatitude)
+                                    ValidateLatLong("Lat", DefMyLatitude)
+                                    TbMyLat.Text = DefMyLatitude.Trim
                                     '-----------------------
                                     BigString = DbDataReader.Item("Longitude").ToString.ToUpper
-                                    ConvertLatLongTo4p1Format("Long", BigString, 999, MyLongitude)
-                                    ValidateLatLong("Long", MyLongitude)
-                                    TbMyLong.Text = MyLongitude.Trim
+                                    ConvertLatLongTo4p1Format("Long", BigString, 999, DefMyLongitude)
+                                    ValidateLatLong("Long", DefMyLongitude)
+                                    TbMyLong.Text = DefMyLongitude.Trim
                                     '-----------------------
                                     Exit Do
                                 End If
