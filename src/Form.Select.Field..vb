@@ -22,11 +22,9 @@ Partial Public Class FormSelF
     Private InitializingTheForm As Boolean
     Private ListViewBoxHasColumns As Boolean
     ''' <summary>
-    ''' Arrays declared without bounds stay Nothing until ReDim sizes them. Reading an element or
-    ''' Length before that throws NullReferenceException, and a plain ReDim discards earlier
-    ''' contents unless Preserve is used.
+    ''' Widths of the list columns from element 1 on, with room for every field.
     ''' </summary>
-    Private ArrMaxColWidths() As Integer
+    Private ArrMaxColWidths(98) As Integer
     Private ListViewColToSort As Integer
     ''' <summary>
     ''' PrtHdr is Nothing until assigned. Joining it with &amp; treats Nothing as an empty string,

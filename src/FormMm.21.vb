@@ -406,9 +406,9 @@ Partial Public Class FormMm
 
             ActivityMm1 = "time"
 
-            ' The offsets 0, 3 and 6 rely on the fixed two-digit "hh:mm:ss" layout. For example,
+            ' The offsets 0, 3 and 6 rely on the fixed two-digit "HH:mm:ss" layout. For example,
             ' "09:07:45" gives "09", "07" and "45".
-            TimeNow = Format(Now, "hh:mm:ss")
+            TimeNow = Format(Now, "HH:mm:ss")
             Dim TimeNowHhNow As String = TimeNow.Substring(0, 2)
             Dim TimeNowMmNow As String = TimeNow.Substring(3, 2)
             Dim TimeNowSsNow As String = TimeNow.Substring(6, 2)

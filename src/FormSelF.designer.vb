@@ -1236,7 +1236,7 @@ Partial Class FormSelF
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.AutoScroll = True
-        Me.AutoSize = True
+        Me.AutoSize = False
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(204, Byte), Integer), CType(CType(229, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.CancelButton = Me.ButtonExit
         Me.ClientSize = New System.Drawing.Size(804, 585)
