@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The main window's panes, awards, setup and help, each run from the program's start.
 ''' </summary>
-Public Class MainWindowTests
+Public Class PanesAwardsSetupHelpTests
     Implements IDisposable
 
     Private ReadOnly Before As String = Directory.GetCurrentDirectory()
