@@ -22,9 +22,9 @@ Partial Public Class FormSelF
     Private InitializingTheForm As Boolean
     Private ListViewBoxHasColumns As Boolean
     ''' <summary>
-    ''' Element n holds the width of ListView column n - 1, for up to 99 columns.
+    ''' Widths of the list columns from element 1 on, with room for every field.
     ''' </summary>
-    Private ArrMaxColWidths(99) As Integer
+    Private ArrMaxColWidths(98) As Integer
     Private ListViewColToSort As Integer
     ''' <summary>
     ''' PrtHdr is Nothing until assigned. Joining it with &amp; treats Nothing as an empty string,
