@@ -113,11 +113,13 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function ExecuteReader() As OleDbDataReader
-            Return New OleDbDataReader(MakeSqliteCommand().ExecuteReader())
+            Dim Cmd As SqliteCommand = MakeSqliteCommand()
+            Return New OleDbDataReader(Cmd.ExecuteReader(), Cmd, Connection)
         End Function
 
         Public Function ExecuteNonQuery() As Integer
             Using Cmd As SqliteCommand = MakeSqliteCommand()
+                Connection.Commands.Remove(Cmd)
                 Return Cmd.ExecuteNonQuery()
             End Using
         End Function
@@ -134,9 +136,11 @@ Namespace Global.System.Data.OleDb
 
     Public Class OleDbDataReader
         Private ReadOnly Rdr As SqliteDataReader
+        Private ReadOnly Cmd As SqliteCommand
+        Private ReadOnly Conn As OleDbConnection
 
-        Friend Sub New(ByVal Reader As SqliteDataReader)
-            Rdr = Reader
+        Friend Sub New(ByVal Reader As SqliteDataReader, ByVal Command As SqliteCommand, ByVal Connection As OleDbConnection)
+            Rdr = Reader : Cmd = Command : Conn = Connection
         End Sub
 
         Public Function Read() As Boolean
@@ -157,6 +161,8 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             Rdr.Close()
+            Cmd.Dispose()
+            Conn.Commands.Remove(Cmd)
         End Sub
 
         ''' <summary>
