@@ -87,7 +87,18 @@ Public Class FormOthr
                 ReturnToFormMm("Other-Diff-Log")
                 Exit Sub
             End If
-            Dim LogPicked As String = OpenFileDialog1.FileName
+            OpenTheLogPicked(OpenFileDialog1.FileName)
+        Catch ex As Exception
+            MessageBoxText = "FormOthr  ..  Button-Diff-Log-Click" & vbCrLf & vbCrLf & ex.Message.ToString
+            CommonErrorAbortRoutine()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A 4.1 log opens as it is; a 3.2 log is first converted into a new 4.1 log.
+    ''' </summary>
+    Private Sub OpenTheLogPicked(ByVal LogPicked As String)
+        Try
             LogsVerNo = ""
             FindVerNumOfLogToOpen(LogPicked)
             If LogsVerNo = LatestVersionOfTheProgram Then
@@ -108,7 +119,7 @@ Public Class FormOthr
             End If
             ReturnToFormMm("Other-Diff-Log")
         Catch ex As Exception
-            MessageBoxText = "FormOthr  ..  Button-Diff-Log-Click" & vbCrLf & vbCrLf & ex.Message.ToString
+            MessageBoxText = "FormOthr  ..  Open-The-Log-Picked" & vbCrLf & vbCrLf & ex.Message.ToString
             CommonErrorAbortRoutine()
         End Try
     End Sub

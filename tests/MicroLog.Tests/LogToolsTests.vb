@@ -179,4 +179,40 @@ Public Class LogToolsTests
         Assert.Equal("JA1QZX", Search())
     End Sub
 
+    <Fact>
+    Public Sub ANewLogIsMadeFromSkelLogOpenedAndTakesAContact()
+        Dim FirstLog As String = FullNameOfCurrentLogOpen
+        Forms.FormOthr.Show()
+        Forms.FormOthr.TbNewLogName.Text = "Second"
+        CallPrivate(Forms.FormOthr, "ButtonNewLog_Click", Nothing, EventArgs.Empty)
+        Assert.Equal(Path.Combine(PathOfDocLogsDir, "MyLog-Second"), FullNameOfCurrentLogOpen)
+        Assert.Equal("Log Name = Second", Forms.FormMm.LabLogName.Text.Trim)
+        Assert.Empty(Forms.FormMm.ListView1.Items)
+        Forms.FormMm.TbCall.Text = "K2QZX"
+        CallPrivate(Forms.FormMm, "TbCall_LostFocus", Nothing, EventArgs.Empty)
+        CallPrivate(Forms.FormMm, "ButtonAdd_Click", Nothing, EventArgs.Empty)
+        Assert.Equal("1", DbValue(FullNameOfCurrentLogOpen, "SELECT count(*) FROM HamLogTable WHERE HisCall = 'K2QZX'"))
+        Assert.Equal("3", DbValue(FirstLog, "SELECT count(*) FROM HamLogTable"))
+    End Sub
+
+    <Fact>
+    Public Sub ADifferentLogOpensAndAnOldOneIsConvertedFirst()
+        Dim FirstLog As String = FullNameOfCurrentLogOpen
+        Forms.FormOthr.Show()
+        Forms.FormOthr.TbNewLogName.Text = "Second"
+        CallPrivate(Forms.FormOthr, "ButtonNewLog_Click", Nothing, EventArgs.Empty)
+        Forms.FormOthr.Show()
+        CallPrivate(Forms.FormOthr, "OpenTheLogPicked", FirstLog)
+        Assert.Equal(FirstLog, FullNameOfCurrentLogOpen)
+        Assert.Equal(3, Forms.FormMm.ListView1.Items.Count)
+        Dim OldLog As String = Path.Combine(Path.GetTempPath(), "Log-Home-" & Guid.NewGuid().ToString("N"))
+        MakeDbFile(OldLog, File.ReadAllText(Path.Combine(AppContext.BaseDirectory, "Data", "Log32.sql")))
+        Forms.FormOthr.Show()
+        CallPrivate(Forms.FormOthr, "OpenTheLogPicked", OldLog)
+        Assert.Equal(PathOfDocLogsDir, Path.GetDirectoryName(FullNameOfCurrentLogOpen))
+        Assert.Equal("4.1", DbValue(FullNameOfCurrentLogOpen, "SELECT LogVerNum FROM LogDefaultsTable"))
+        Assert.Equal(3, Forms.FormMm.ListView1.Items.Count)
+        Assert.Contains("G4QZX", ListedCalls(Forms.FormMm.ListView1, 1))
+    End Sub
+
 End Class
