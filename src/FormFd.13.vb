@@ -450,7 +450,7 @@ Partial Public Class FormFd
 
             DetermineTheSectons()
 
-            FdHisSect = ArrlSectCodeXmtrLoc
+            TempFdHisSect = ArrlSectCodeXmtrLoc
             TbSection.Text = ArrlSectCodeXmtrLoc
 
             DispNameAddrInContactBox()
@@ -535,7 +535,7 @@ Partial Public Class FormFd
 
 
                 ArrlSectCodeXmtrLoc = "DX"
-                FdHisSect = ArrlSectCodeXmtrLoc
+                TempFdHisSect = ArrlSectCodeXmtrLoc
                 TbSection.Text = ArrlSectCodeXmtrLoc
                 ArrlSectCode4maps = ""
 
@@ -604,8 +604,8 @@ Partial Public Class FormFd
 
             ' Only the in-memory default changes here; this handler writes nothing to the log
             ' defaults table.
-            FdDefFreq = TbFreq.Text.Trim
-            TbFreq.Text = FdDefFreq
+            DefFreq = TbFreq.Text.Trim
+            TbFreq.Text = DefFreq
 
         Catch ex As Exception
             Dim ErStr As String = ex.Message.ToString
