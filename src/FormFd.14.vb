@@ -208,9 +208,9 @@ Partial Public Class FormFd
             Dim Hh As String, Mm As String, Ss As String
             Dim RcvdByte As Byte
 
-            ' "hh" is the 12-hour clock, so 13:05 displays as 01:05. The substrings rely on fixed
-            ' positions: two digits, a one-character separator, two digits, and so on.
-            TimeStr = Format(Now, "hh:mm:ss")
+            ' The substrings rely on fixed positions: two digits, a one-character separator, two
+            ' digits, and so on.
+            TimeStr = Format(Now, "HH:mm:ss")
             Hh = TimeStr.Substring(0, 2)
             Mm = TimeStr.Substring(3, 2)
             Ss = TimeStr.Substring(6, 2)

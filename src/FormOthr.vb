@@ -57,14 +57,16 @@ Public Class FormOthr
             ' A log is a file "MyLog-name" in the Logs folder, so the name must make a file name.
             If NewName = "" Or NewName.IndexOfAny(IO.Path.GetInvalidFileNameChars) >= 0 Or NewName.Contains("\") Then
                 MessageBoxText = "Type a name for the new log (letters, digits, spaces) in the box first."
-                Call DispWarningOrNoteDialogBox("h", "N", "N", "New log", False, False, "ok")
+                MessageBoxTitleBar = "New log"
+                Call DispWarningOrNoteDialogBox("h", "N", "N", MessageBoxTitleBar, False, False, "ok")
                 TbNewLogName.Select()
                 Exit Sub
             End If
             FullNameOfNextLogToOpen = IO.Path.Combine(PathOfDocLogsDir, "MyLog-" & NewName)
             If My.Computer.FileSystem.FileExists(FullNameOfNextLogToOpen) Then
                 MessageBoxText = "A log named (" & NewName & ") already exists. Choose another name."
-                Call DispWarningOrNoteDialogBox("h", "N", "N", "New log", False, False, "ok")
+                MessageBoxTitleBar = "New log"
+                Call DispWarningOrNoteDialogBox("h", "N", "N", MessageBoxTitleBar, False, False, "ok")
                 TbNewLogName.Select()
                 Exit Sub
             End If
@@ -114,7 +116,8 @@ Public Class FormOthr
                 Convert3p2LogTo4p1Log(LogPicked, NewLog)
             Else
                 MessageBoxText = "The file (" & LogPicked & ") is not a log that this program can open."
-                Call DispWarningOrNoteDialogBox("h", "N", "N", "Open a different log", False, False, "ok")
+                MessageBoxTitleBar = "Open a different log"
+                Call DispWarningOrNoteDialogBox("h", "N", "N", MessageBoxTitleBar, False, False, "ok")
                 Exit Sub
             End If
             ReturnToFormMm("Other-Diff-Log")
