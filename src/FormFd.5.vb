@@ -382,9 +382,9 @@ Partial Public Class FormFd
             ' aborting. Ping's return value is ignored, so only an exception from Ping stops the
             ' lookup here.
             QrzErrorMessage = "Unable to connect to the internet"
-            My.Computer.Network.Ping("www.google.com")
+            My.Computer.Network.Ping(My.Settings.PingHost)
 
-            QrzUrl = "http://xmldata.qrz.com/xml/current/?s="
+            QrzUrl = My.Settings.QrzXmlHttpUrl + "?s="
             QrzUrl += QrzWebSessionKey.Trim
             QrzUrl += ";callsign="
             QrzUrl += TheCall

@@ -50,7 +50,7 @@ Partial Public Class FormFd
 
     Dim GraphicFdUsMap As Graphics
 
-    Dim DxSpotUrl As String = "http://www.dxsummit.fi/text/dx25.html"
+    Dim DxSpotUrl As String = My.Settings.DxSpotUrl
 
     Dim CbAddTf, CbChgTf, CbDelTf, CbPrtTf, Tf, ValidClass, ValidSect As Boolean
 

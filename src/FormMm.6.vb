@@ -116,7 +116,7 @@ Partial Public Class FormMm
             LogDefContinentXmtrLoc = ""
             LogDefWpxPrefixXmtrLoc = ""
 
-            DxSpotUrl = "http://www.dxsummit.fi/text/dx25.html"     'dx-summit
+            DxSpotUrl = My.Settings.DxSpotUrl     'dx-summit
 
 
             Dim myUri As New Uri(DxSpotUrl)

@@ -230,7 +230,7 @@ end1:
 
       ' Any failure to download or decode the image falls to the Catch below. That shows the
       ' stored no-data image and raises no error dialog.
-      ImageMain = New Bitmap(New MemoryStream((New WebClient().DownloadData("http://www.hamqsl.com/solar101pic.php"))))
+      ImageMain = New Bitmap(New MemoryStream((New WebClient().DownloadData(My.Settings.SolarImageUrl))))
 
       If LorR = "L" Then
         PicBoxLeftBlowUpInside.Image = ImageMain

@@ -45,10 +45,10 @@ Partial Public Class FormMm
             '
             QrzErrorMessage = "Unable to connect to the internet for QRZ"
             '
-            My.Computer.Network.Ping("www.google.com") ' This is to check if the internet is reachable
+            My.Computer.Network.Ping(My.Settings.PingHost) ' This is to check if the internet is reachable
             ' The session key is trimmed, but TheCall goes into the query string exactly as
             ' passed.
-            QrzUrl = "https://xmldata.qrz.com/xml/current/?s="
+            QrzUrl = My.Settings.QrzXmlHttpsUrl + "?s="
             QrzUrl += QrzWebSessionKey.Trim
             QrzUrl += ";callsign="
             QrzUrl += TheCall

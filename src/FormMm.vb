@@ -20,7 +20,7 @@ Partial Public Class FormMm
     Private ArrWkStatePixelX(50) As Integer
     Private ArrWkStatePixelY(50) As Integer
 
-    Private DxSpotUrl As String = "http://www.dxsummit.fi/text/dx25.html"
+    Private DxSpotUrl As String = My.Settings.DxSpotUrl
 
     Private UsOrCan As Boolean = False
 

@@ -1079,7 +1079,7 @@ ExitPoint:
 
       DataFromQrzWebSite = ""
 
-      QrzUrl = "https://xmldata.qrz.com/xml/current/?username="
+      QrzUrl = My.Settings.QrzXmlHttpsUrl + "?username="
       QrzUrl += QrzUsername.Trim
       QrzUrl += ";password="
       QrzUrl += QrzPassword.Trim
@@ -1088,7 +1088,7 @@ ExitPoint:
       WebRespErr = ""
 
       WebRespErr = "Unable to access the internet"
-      My.Computer.Network.Ping("www.google.com")
+      My.Computer.Network.Ping(My.Settings.PingHost)
 
       WebRespErr = "Unable to connect to QRZ"
       WebReq = System.Net.WebRequest.Create(QrzUrl)

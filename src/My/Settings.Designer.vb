@@ -39,6 +39,51 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://xmldata.qrz.com/xml/current/")>  _
+        Public ReadOnly Property QrzXmlHttpsUrl() As String
+            Get
+                Return CType(Me("QrzXmlHttpsUrl"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://xmldata.qrz.com/xml/current/")>  _
+        Public ReadOnly Property QrzXmlHttpUrl() As String
+            Get
+                Return CType(Me("QrzXmlHttpUrl"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://www.dxsummit.fi/text/dx25.html")>  _
+        Public ReadOnly Property DxSpotUrl() As String
+            Get
+                Return CType(Me("DxSpotUrl"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://www.hamqsl.com/solar101pic.php")>  _
+        Public ReadOnly Property SolarImageUrl() As String
+            Get
+                Return CType(Me("SolarImageUrl"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("www.google.com")>  _
+        Public ReadOnly Property PingHost() As String
+            Get
+                Return CType(Me("PingHost"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
