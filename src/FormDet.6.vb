@@ -412,10 +412,10 @@ Partial Public Class FormDet
                 '
             Else
                 Try
-                    ' With a plain web address, Process.Start hands it to the default browser. Any
+                    ' With a plain web address, OpenWebAddress hands it to the default browser. Any
                     ' failure, whatever its cause, is shown as a single "no internet" note and the
                     ' click ends there.
-                    Call System.Diagnostics.Process.Start(Url)
+                    Call OpenWebAddress(Url)
                 Catch ex As Exception
                     '
                     Dim ExMessage As String = "Unable to access the internet."

@@ -603,7 +603,7 @@ Partial Public Class FormMm
     End Sub
 
     ''' <summary>
-    ''' Acts only when the left panel shows "Books". Process.Start opens the address with the
+    ''' Acts only when the left panel shows "Books". OpenWebAddress opens the address with the
     ''' system's default handler.
     ''' </summary>
     Private Sub PicBoxLeftBlowUpInside_Click(sender As Object, e As EventArgs) Handles PicBoxLeftBlowUpInside.Click
@@ -613,7 +613,7 @@ Partial Public Class FormMm
             If LogDefMmLeftBlowupImage <> "Books" Then Exit Try
 
             Dim XX As String = "http://www.amazon.com/dp/1732164029"
-            Process.Start(XX)
+            OpenWebAddress(XX)
 
             Exit Try
 

@@ -32,7 +32,7 @@ Partial Public Class FormMm
             End If
             Dim Url As String
             Url = ("https://www.bookstore.example/learn-to-program-book")
-            System.Diagnostics.Process.Start(Url)
+            OpenWebAddress(Url)
 
         Catch ex As Exception
             Dim exs As String

@@ -967,7 +967,7 @@ ExitPoint:
       If UrlTmp = "" Then Exit Sub
 
       Try
-        System.Diagnostics.Process.Start(UrlTmp)
+        OpenWebAddress(UrlTmp)
       Catch ex As Exception
         Dim MsgTxt As String = "Unable to access the internet."
         MessageBoxText = MsgTxt

@@ -252,6 +252,19 @@ try0080:
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Opens a web address in the browser. Mono's Process.Start(address) does not hand it on to
+    ''' xdg-open (it fails with "Cannot find the specified file"), so on Unix xdg-open is started
+    ''' by name.
+    ''' </summary>
+    Public Sub OpenWebAddress(ByVal Url As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", Quote & Url & Quote)
+        Else
+            Process.Start(Url)
+        End If
+    End Sub
+
     Public Sub ConvertAscStrToHexStr(ByVal AsciiString As String, ByRef HexString As String)
         ' converts ascii string of text to string of hex numbers
         Try
