@@ -147,7 +147,7 @@ Module WebStandIn
     Private Function SolarPicture() As Byte()
         Dim Pairs As List(Of String()) = DataLines("solar.txt").Select(Function(L) {L.Substring(0, Math.Max(L.LastIndexOf(" "c), 0)).Trim(), L.Substring(L.LastIndexOf(" "c) + 1)}).ToList()
         Dim Rows As Integer = (Pairs.Count + 1) \ 2
-        Using Pic As New Bitmap(460, 40 + 22 * Rows), G As Graphics = Graphics.FromImage(Pic),
+        Using Pic As New Bitmap(460, Math.Max(147, 40 + 22 * Rows)), G As Graphics = Graphics.FromImage(Pic),
               TitleFont As New Font(FontFamily.GenericSansSerif, 12, FontStyle.Bold), ValueFont As New Font(FontFamily.GenericSansSerif, 10)
             G.Clear(Color.FromArgb(10, 30, 70))
             G.DrawString("Solar-Terrestrial Data  " & Date.UtcNow.ToString("dd MMM yyyy HHmm") & " GMT", TitleFont, Brushes.Gold, 8, 6)

@@ -1,0 +1,121 @@
+' The program's web jobs against the web stand-in (stubs/web), which the test starts on a free
+' port of 127.0.0.1 with data files of its own; the address settings point at it.
+Public Class WebTests
+
+    Private Shared ReadOnly BaseUrl As String = StartWebStandIn()
+
+    Private Shared Function StartWebStandIn() As String
+        Dim Dir As String = Path.Combine(Path.GetTempPath(), "microlog-web-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Dir)
+        File.WriteAllText(Path.Combine(Dir, "qrz-users.txt"), "K9TST secret99" & vbLf)
+        File.WriteAllText(Path.Combine(Dir, "qrz-calls.txt"),
+            "call KA1XYZ" & vbLf & "fname ANNA" & vbLf & "name PETERSEN" & vbLf & "addr2 SPRINGFIELD" & vbLf & "state ma" & vbLf & "grid fn32qc" & vbLf)
+        File.WriteAllText(Path.Combine(Dir, "spots.txt"),
+            "K1TTT 14074.0 ZS6AAA 1152 ft8 -12" & vbLf & "DL7XX 7155.5 VK2ZZ 1158 usb 59" & vbLf & "OH2BBB 14025.0 JA1ABC 1203 cq up 1" & vbLf & "G4AAA 21025.0 UA3ABC 1149 cw" & vbLf)
+        Dim Probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Probe.Start()
+        Dim Port As String = CType(Probe.LocalEndpoint, Net.IPEndPoint).Port.ToString()
+        Probe.Stop()
+        Dim StandIn As Reflection.Assembly = Reflection.Assembly.LoadFrom(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WebStandIn.exe"))
+        Dim Server As New Threading.Thread(Sub() StandIn.EntryPoint.Invoke(Nothing, {New String() {Port, Dir}})) With {.IsBackground = True}
+        Server.Start()
+        Dim Url As String = "http://127.0.0.1:" & Port & "/"
+        For Try1 As Integer = 1 To 50
+            Try
+                Using C As New Net.Sockets.TcpClient("127.0.0.1", CInt(Port))
+                End Using
+                Exit For
+            Catch ex As Net.Sockets.SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+        Dim Settings As Global.MicroLog.My.MySettings = Global.MicroLog.My.MySettings.Default
+        Settings("QrzXmlHttpsUrl") = Url & "xml/current/"
+        Settings("QrzXmlHttpUrl") = Url & "xml/current/"
+        Settings("DxSpotUrl") = Url & "text/dx25.html"
+        Settings("SolarImageUrl") = Url & "solar101pic.php"
+        Settings("PingHost") = "127.0.0.1"
+        Return Url
+    End Function
+
+    Private Shared Sub CallPrivate(ByVal Obj As Object, ByVal Name As String, ByVal ParamArray Args() As Object)
+        Obj.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Obj, Args)
+    End Sub
+
+    Private Shared Function SessionKeyFromLogin() As String
+        Dim Reply As String = New Net.WebClient().DownloadString(BaseUrl & "xml/current/?username=K9TST;password=secret99")
+        Return Reply.Substring(Reply.IndexOf("<Key>") + 5, Reply.IndexOf("</Key>") - Reply.IndexOf("<Key>") - 5)
+    End Function
+
+    <Fact>
+    Public Sub QrzLoginWithAWrongPasswordShowsQrzsErrorText()
+        Using Frm As New FormRac()
+            Frm.TbLoginUn.Text = "K9TST"
+            Frm.TbLoginPw.Text = "wrong"
+            CallPrivate(Frm, "ButtonLoginLogin_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("Username/password incorrect", Frm.LabLoginHd.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowLooksUpACallAtQrz()
+        QrzUsername = "K9TST" : QrzPassword = "secret99" : QrzWebSessionKey = SessionKeyFromLogin()
+        Using Frm As New FormMm()
+            CallPrivate(Frm, "GetHamsRecFromQrzWebsite", "KA1XYZ")
+            Assert.Equal("Y", RecInQrzDbYn)
+            Assert.Equal("KA1XYZ", QrzDbFieldArray(1))
+            Assert.Equal("Anna", QrzDbFieldArray(4))
+            Assert.Equal("Springfield", QrzDbFieldArray(7))
+            Assert.Equal("MA", QrzDbFieldArray(8))
+            Assert.Equal("FN32QC", QrzDbFieldArray(14))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FieldDayLooksUpACallAndAnUnknownCallLeavesTheFieldsEmpty()
+        QrzUsername = "K9TST" : QrzPassword = "secret99" : QrzWebSessionKey = SessionKeyFromLogin()
+        Using Frm As New FormFd()
+            CallPrivate(Frm, "GetHamsRecFromQrzWebsite", "KA1XYZ")
+            Assert.Equal("Y", RecInQrzDbYn)
+            Assert.Equal("Petersen", QrzDbFieldArray(5))
+            CallPrivate(Frm, "GetHamsRecFromQrzWebsite", "N0NE")
+            Assert.Equal("N", RecInQrzDbYn)
+            Assert.Equal("Not found: N0NE", QrzErrorMessage)
+            Assert.Equal("", QrzDbFieldArray(1) & QrzDbFieldArray(5))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SpotPaneListsTheSpotsOfTheDefaultBandLatestFirstAndSortsOnAColumnClick()
+        LogDefMmLeftBlowupImage = "Spots" : LogDefMmSpotFilter = "B" : DefBand = "20 m" : RigContEnabledYn = "N"
+        Using Frm As New FormMm()
+            Dim Handle As IntPtr = Frm.ListViewLeftDxSpots.Handle
+            CallPrivate(Frm, "DispDxSpots", "L")
+            Dim Calls As Func(Of String) = Function() String.Join(" ", Frm.ListViewLeftDxSpots.Items.Cast(Of ListViewItem).Select(Function(I) I.Text))
+            Assert.Equal("JA1ABC ZS6AAA", Calls())
+            Assert.Equal({"14025", "1203", "OH2BBB", "cq"}, {1, 2, 4, 5}.Select(Function(C) Frm.ListViewLeftDxSpots.Items(0).SubItems(C).Text))
+            CallPrivate(Frm, "ListViewLeftDxSpots_ColumnClick", Frm.ListViewLeftDxSpots, New ColumnClickEventArgs(4))
+            Assert.Equal("ZS6AAA JA1ABC", Calls())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CallbookLinkHandsItsAddressToTheBrowser()
+        Dim Log As String = Path.Combine(Path.GetTempPath(), "microlog-browser-" & Guid.NewGuid().ToString("N") & ".log")
+        Dim Stubs As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until File.Exists(Path.Combine(Stubs, "stubs", "xdg-open"))
+            Stubs = Path.GetDirectoryName(Stubs.TrimEnd(Path.DirectorySeparatorChar))
+        Loop
+        Environment.SetEnvironmentVariable("PATH", Path.Combine(Stubs, "stubs") & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        Environment.SetEnvironmentVariable("BROWSER_STANDIN_LOG", Log)
+        Using Frm As New FormRac()
+            CallPrivate(Frm, "LinkLabRac_LinkClicked", Frm.LinkLabQrz, Nothing)
+        End Using
+        For Try1 As Integer = 1 To 50
+            If File.Exists(Log) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal("http://www.qrz.com", File.ReadAllText(Log).Trim())
+    End Sub
+
+End Class
