@@ -12,6 +12,7 @@ Public Class WebTests
             "call KA1XYZ" & vbLf & "fname ANNA" & vbLf & "name PETERSEN" & vbLf & "addr2 SPRINGFIELD" & vbLf & "state ma" & vbLf & "grid fn32qc" & vbLf)
         File.WriteAllText(Path.Combine(Dir, "spots.txt"),
             "K1TTT 14074.0 ZS6AAA 1152 ft8 -12" & vbLf & "DL7XX 7155.5 VK2ZZ 1158 usb 59" & vbLf & "OH2BBB 14025.0 JA1ABC 1203 cq up 1" & vbLf & "G4AAA 21025.0 UA3ABC 1149 cw" & vbLf)
+        File.WriteAllText(Path.Combine(Dir, "solar.txt"), "SFI 152" & vbLf & "K-Index 2" & vbLf)
         Dim Probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         Probe.Start()
         Dim Port As String = CType(Probe.LocalEndpoint, Net.IPEndPoint).Port.ToString()
@@ -42,24 +43,33 @@ Public Class WebTests
         Obj.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Obj, Args)
     End Sub
 
-    Private Shared Function SessionKeyFromLogin() As String
-        Dim Reply As String = New Net.WebClient().DownloadString(BaseUrl & "xml/current/?username=K9TST;password=secret99")
-        Return Reply.Substring(Reply.IndexOf("<Key>") + 5, Reply.IndexOf("</Key>") - Reply.IndexOf("<Key>") - 5)
-    End Function
-
-    <Fact>
-    Public Sub QrzLoginWithAWrongPasswordShowsQrzsErrorText()
+    ' Logs in through FormRac with the account of the stand-in's data, the program defaults kept in
+    ' a scratch copy of OthS.
+    Private Shared Sub LogInToQrz(ByVal Password As String, ByVal Check As Action(Of FormRac))
+        FullNameOfDocDirOthS = Path.Combine(ScratchDirWith("OthS"), "OthS")
         Using Frm As New FormRac()
             Frm.TbLoginUn.Text = "K9TST"
-            Frm.TbLoginPw.Text = "wrong"
+            Frm.TbLoginPw.Text = Password
             CallPrivate(Frm, "ButtonLoginLogin_Click", Nothing, EventArgs.Empty)
-            Assert.Equal("Username/password incorrect", Frm.LabLoginHd.Text)
+            Check(Frm)
         End Using
     End Sub
 
     <Fact>
-    Public Sub MainWindowLooksUpACallAtQrz()
-        QrzUsername = "K9TST" : QrzPassword = "secret99" : QrzWebSessionKey = SessionKeyFromLogin()
+    Public Sub QrzLoginKeepsTheSessionKeyAndAWrongPasswordShowsQrzsErrorText()
+        LogInToQrz("wrong", Sub(Frm) Assert.Equal("Username/password incorrect", Frm.LabLoginHd.Text))
+        LogInToQrz("secret99", Sub(Frm) Assert.False(Frm.PanelLogin.Visible))
+        Dim Key As String = QrzWebSessionKey
+        Assert.Equal(32, Key.Length)
+        QrzWebSessionKey = ""
+        GetProgramDefaultsFromOthDb()
+        Assert.Equal("K9TST~secret99~" & Key, PathToQrzDb)
+        Assert.Equal(Key, QrzWebSessionKey)
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowLooksUpACallAtQrzAndAnUnknownCallShowsQrzsTextWithEmptyFields()
+        LogInToQrz("secret99", Sub(Frm) Return)
         Using Frm As New FormMm()
             CallPrivate(Frm, "GetHamsRecFromQrzWebsite", "KA1XYZ")
             Assert.Equal("Y", RecInQrzDbYn)
@@ -68,12 +78,16 @@ Public Class WebTests
             Assert.Equal("Springfield", QrzDbFieldArray(7))
             Assert.Equal("MA", QrzDbFieldArray(8))
             Assert.Equal("FN32QC", QrzDbFieldArray(14))
+            CallPrivate(Frm, "GetHamsRecFromQrzWebsite", "N0NE")
+            Assert.Equal("N", RecInQrzDbYn)
+            Assert.Equal("Not found: N0NE", Frm.TbNotes.Text)
+            Assert.Equal("", QrzDbFieldArray(1) & QrzDbFieldArray(4))
         End Using
     End Sub
 
     <Fact>
     Public Sub FieldDayLooksUpACallAndAnUnknownCallLeavesTheFieldsEmpty()
-        QrzUsername = "K9TST" : QrzPassword = "secret99" : QrzWebSessionKey = SessionKeyFromLogin()
+        LogInToQrz("secret99", Sub(Frm) Return)
         Using Frm As New FormFd()
             CallPrivate(Frm, "GetHamsRecFromQrzWebsite", "KA1XYZ")
             Assert.Equal("Y", RecInQrzDbYn)
@@ -96,6 +110,18 @@ Public Class WebTests
             Assert.Equal({"14025", "1203", "OH2BBB", "cq"}, {1, 2, 4, 5}.Select(Function(C) Frm.ListViewLeftDxSpots.Items(0).SubItems(C).Text))
             CallPrivate(Frm, "ListViewLeftDxSpots_ColumnClick", Frm.ListViewLeftDxSpots, New ColumnClickEventArgs(4))
             Assert.Equal("ZS6AAA JA1ABC", Calls())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SolarPaneShowsThePictureOfTheStandIn()
+        FullNameOfDocDirOthS = Path.Combine(ScratchDirWith("OthS"), "OthS")
+        FullNameOfCurrentLogOpen = Path.Combine(ScratchDirWith("SkelLog"), "SkelLog")
+        FillStateNameEtcArrays()
+        ReadTheLogDefaultsRecord(FullNameOfCurrentLogOpen)
+        Using Frm As New FormMm()
+            CallPrivate(Frm, "DispSolarMapOnForm", "L")
+            Assert.Equal(New Size(460, 147), Frm.PicBoxLeftBlowUpInside.Image.Size)
         End Using
     End Sub
 
