@@ -410,7 +410,6 @@ Partial Class FormRac
     Me.PanelLogin.Controls.Add(Me.TbSrqcFld)
     Me.PanelLogin.Location = New System.Drawing.Point(302, 108)
     Me.PanelLogin.Name = "PanelLogin"
-    Me.PanelLogin.Padding = New System.Windows.Forms.Padding(50)
     Me.PanelLogin.Size = New System.Drawing.Size(415, 182)
     Me.PanelLogin.TabIndex = 647
     '
