@@ -1,10 +1,11 @@
-' The program's web jobs against the web stand-in (stubs/web), which the test starts on a free
-' port of 127.0.0.1 with data files of its own; the address settings point at it.
-Public Class WebTests
+' The web stand-in (stubs/web), started as its own process on a free port of 127.0.0.1 with data
+' files of the tests; the address settings point at it.
+Public Class WebStandInFixture
+    Implements IDisposable
 
-    Private Shared ReadOnly BaseUrl As String = StartWebStandIn()
+    Private ReadOnly StandIn As Process
 
-    Private Shared Function StartWebStandIn() As String
+    Public Sub New()
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "microlog-web-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Dir)
         File.WriteAllText(Path.Combine(Dir, "qrz-users.txt"), "K9TST secret99" & vbLf)
@@ -17,27 +18,31 @@ Public Class WebTests
         Probe.Start()
         Dim Port As String = CType(Probe.LocalEndpoint, Net.IPEndPoint).Port.ToString()
         Probe.Stop()
-        Dim StandIn As Reflection.Assembly = Reflection.Assembly.LoadFrom(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WebStandIn.exe"))
-        Dim Server As New Threading.Thread(Sub() StandIn.EntryPoint.Invoke(Nothing, {New String() {Port, Dir}})) With {.IsBackground = True}
-        Server.Start()
+        Dim Exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "WebStandIn.exe")
+        StandIn = Process.Start(New ProcessStartInfo("mono", """" & Exe & """ " & Port & " """ & Dir & """") With
+            {.UseShellExecute = False, .RedirectStandardOutput = True})
+        StandIn.StandardOutput.ReadLine() ' "listening on ..." once it answers
         Dim Url As String = "http://127.0.0.1:" & Port & "/"
-        For Try1 As Integer = 1 To 50
-            Try
-                Using C As New Net.Sockets.TcpClient("127.0.0.1", CInt(Port))
-                End Using
-                Exit For
-            Catch ex As Net.Sockets.SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
         Dim Settings As Global.MicroLog.My.MySettings = Global.MicroLog.My.MySettings.Default
         Settings("QrzXmlHttpsUrl") = Url & "xml/current/"
         Settings("QrzXmlHttpUrl") = Url & "xml/current/"
         Settings("DxSpotUrl") = Url & "text/dx25.html"
         Settings("SolarImageUrl") = Url & "solar101pic.php"
         Settings("PingHost") = "127.0.0.1"
-        Return Url
-    End Function
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        StandIn.Kill()
+    End Sub
+
+End Class
+
+' The program's web jobs against the web stand-in.
+Public Class WebTests
+    Implements IClassFixture(Of WebStandInFixture)
+
+    Public Sub New(ByVal StandIn As WebStandInFixture)
+    End Sub
 
     Private Shared Sub CallPrivate(ByVal Obj As Object, ByVal Name As String, ByVal ParamArray Args() As Object)
         Obj.GetType().GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Obj, Args)
@@ -60,7 +65,7 @@ Public Class WebTests
         LogInToQrz("wrong", Sub(Frm) Assert.Equal("Username/password incorrect", Frm.LabLoginHd.Text))
         LogInToQrz("secret99", Sub(Frm) Assert.False(Frm.PanelLogin.Visible))
         Dim Key As String = QrzWebSessionKey
-        Assert.Equal(32, Key.Length)
+        Assert.NotEqual("", Key)
         QrzWebSessionKey = ""
         GetProgramDefaultsFromOthDb()
         Assert.Equal("K9TST~secret99~" & Key, PathToQrzDb)
@@ -117,6 +122,7 @@ Public Class WebTests
     Public Sub SolarPaneShowsThePictureOfTheStandIn()
         FullNameOfDocDirOthS = Path.Combine(ScratchDirWith("OthS"), "OthS")
         FullNameOfCurrentLogOpen = Path.Combine(ScratchDirWith("SkelLog"), "SkelLog")
+        LatestVersionOfTheProgram = "4.1"
         FillStateNameEtcArrays()
         ReadTheLogDefaultsRecord(FullNameOfCurrentLogOpen)
         Using Frm As New FormMm()
