@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' The look-ups of FormMm.8/9.vb reach the callbook stand-ins (stubs/callbooks) that the build
 ' puts beside MicroLog.exe; each test writes its own data file to a temp folder.
 Public Class CallbookTests
