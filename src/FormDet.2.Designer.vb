@@ -1091,7 +1091,6 @@ Partial Class FormDet
         'ComboHowContact
         Me.ComboHowContact.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboHowContact.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboHowContact.DropDownWidth = 80
         Me.ComboHowContact.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboHowContact.FormattingEnabled = True
         Me.ComboHowContact.Items.AddRange(New Object() {"", "Called CQ", "Answered CQ", "Called them", "Answered them", "net", "contest"})
@@ -1106,7 +1105,6 @@ Partial Class FormDet
         'ComboIota
         Me.ComboIota.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboIota.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboIota.DropDownWidth = 80
         Me.ComboIota.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboIota.FormattingEnabled = True
         Me.ComboIota.Location = New System.Drawing.Point(154, 483)
@@ -1269,7 +1267,6 @@ Partial Class FormDet
         'ComboContinent
         Me.ComboContinent.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboContinent.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboContinent.DropDownWidth = 80
         Me.ComboContinent.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboContinent.FormattingEnabled = True
         Me.ComboContinent.Items.AddRange(New Object() {"", "Africa", "Antarctica", "Asia", "Europe", "North America", "Oceania", "South America", "Unknown"})
@@ -1490,7 +1487,6 @@ Partial Class FormDet
         'ComboClass
         Me.ComboClass.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboClass.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboClass.DropDownWidth = 80
         Me.ComboClass.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboClass.FormattingEnabled = True
         Me.ComboClass.Items.AddRange(New Object() {"", "Novice", "Tech", "Tech Plus", "General", "Advanced", "Extra", "VE basic", "VE 5 wpm", "VE 12 wpm", "VE advanced", "VE basic-honors"})
@@ -1597,7 +1593,6 @@ Partial Class FormDet
         'ComboXmtrCountry
         Me.ComboXmtrCountry.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboXmtrCountry.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboXmtrCountry.DropDownWidth = 80
         Me.ComboXmtrCountry.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboXmtrCountry.FormattingEnabled = True
         Me.ComboXmtrCountry.Location = New System.Drawing.Point(154, 257)
@@ -1623,7 +1618,6 @@ Partial Class FormDet
         'ComboXmtrArrlSec
         Me.ComboXmtrArrlSec.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboXmtrArrlSec.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboXmtrArrlSec.DropDownWidth = 80
         Me.ComboXmtrArrlSec.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboXmtrArrlSec.FormattingEnabled = True
         Me.ComboXmtrArrlSec.Location = New System.Drawing.Point(154, 447)
@@ -1649,7 +1643,6 @@ Partial Class FormDet
         'ComboXmtrState
         Me.ComboXmtrState.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboXmtrState.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboXmtrState.DropDownWidth = 80
         Me.ComboXmtrState.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboXmtrState.FormattingEnabled = True
         Me.ComboXmtrState.Location = New System.Drawing.Point(156, 221)
@@ -1707,7 +1700,6 @@ Partial Class FormDet
         'ComboHomeCountry
         Me.ComboHomeCountry.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboHomeCountry.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboHomeCountry.DropDownWidth = 80
         Me.ComboHomeCountry.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboHomeCountry.FormattingEnabled = True
         Me.ComboHomeCountry.Items.AddRange(New Object() {" ", "Bonaire Island  (or)  Curacao Island  (Netherlands Antilles)", "Canada", "RACES", "special event", "United States"})
@@ -1734,7 +1726,6 @@ Partial Class FormDet
         'ComboHomeState
         Me.ComboHomeState.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboHomeState.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboHomeState.DropDownWidth = 80
         Me.ComboHomeState.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboHomeState.FormattingEnabled = True
         Me.ComboHomeState.Items.AddRange(New Object() {" ", "District of Columbia", "Missouri", "Newfoundland - Labador", "RACES", "special event"})
@@ -1838,7 +1829,6 @@ Partial Class FormDet
         'ComboTypeStation
         Me.ComboTypeStation.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboTypeStation.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboTypeStation.DropDownWidth = 80
         Me.ComboTypeStation.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboTypeStation.FormattingEnabled = True
         Me.ComboTypeStation.Items.AddRange(New Object() {"", "club", "individual", "military", "RACES", "special event"})

@@ -560,7 +560,6 @@ Partial Class FormFd
         Me.ComboBand.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboBand.BackColor = System.Drawing.SystemColors.Window
         Me.ComboBand.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboBand.DropDownWidth = 80
         Me.ComboBand.Font = New System.Drawing.Font("Courier New", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboBand.FormattingEnabled = True
         Me.ComboBand.Location = New System.Drawing.Point(71, 482)
@@ -706,7 +705,6 @@ Partial Class FormFd
         '
         Me.ComboMode.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboMode.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboMode.DropDownWidth = 80
         Me.ComboMode.Font = New System.Drawing.Font("Courier New", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboMode.FormattingEnabled = True
         Me.ComboMode.Location = New System.Drawing.Point(248, 482)

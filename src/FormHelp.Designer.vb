@@ -92,7 +92,6 @@ Partial Class FormHelp
         Me.ComboHelp.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboHelp.DropDownHeight = 200
         Me.ComboHelp.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboHelp.DropDownWidth = 80
         Me.ComboHelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboHelp.FormattingEnabled = True
         Me.ComboHelp.IntegralHeight = False

@@ -459,7 +459,6 @@ Partial Class FormMm
         Me.ComboBand.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboBand.CausesValidation = False
         Me.ComboBand.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboBand.DropDownWidth = 80
         Me.ComboBand.Font = New System.Drawing.Font("Courier New", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboBand.FormattingEnabled = True
         Me.ComboBand.Location = New System.Drawing.Point(74, 334)

@@ -134,7 +134,6 @@ Partial Class FormRigI
         Me.ComboTypeRadio.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboTypeRadio.BackColor = System.Drawing.SystemColors.Window
         Me.ComboTypeRadio.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboTypeRadio.DropDownWidth = 80
         Me.ComboTypeRadio.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.ComboTypeRadio.Font = New System.Drawing.Font("Courier New", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboTypeRadio.FormattingEnabled = True

@@ -87,7 +87,6 @@ Partial Class FormStat
         '
         Me.ComboAward.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboAward.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboAward.DropDownWidth = 80
         Me.ComboAward.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboAward.FormattingEnabled = True
         Me.ComboAward.Items.AddRange(New Object() {"1010 numbers", "arrl sections", "call prefixes  (wpx)", "continents  (wac)", "counties", "countries  (dxcc)", "cq zones  (waz)", "fist numbers", "grids", "islands  (iota)", "itu zones", "qcwa numbers", "states  (was)"})
@@ -116,7 +115,6 @@ Partial Class FormStat
         '
         Me.ComboBand.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboBand.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboBand.DropDownWidth = 80
         Me.ComboBand.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboBand.FormattingEnabled = True
         Me.ComboBand.Location = New System.Drawing.Point(190, 440)
@@ -144,7 +142,6 @@ Partial Class FormStat
         '
         Me.ComboMode.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboMode.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboMode.DropDownWidth = 80
         Me.ComboMode.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboMode.FormattingEnabled = True
         Me.ComboMode.Location = New System.Drawing.Point(342, 442)
@@ -172,7 +169,6 @@ Partial Class FormStat
         '
         Me.ComboFilter.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.ComboFilter.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.ComboFilter.DropDownWidth = 80
         Me.ComboFilter.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ComboFilter.FormattingEnabled = True
         Me.ComboFilter.Items.AddRange(New Object() {"no filters", "confirmed contacts only", "echolink contacts only", "IRLP contacts only", "mobile stations only", "QRP contacts only", "satellite contacts only", "YL contacts only"})

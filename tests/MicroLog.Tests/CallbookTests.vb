@@ -6,6 +6,11 @@ Public Class CallbookTests
     Private ReadOnly Mm As New FormMm
     Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
 
+    Public Sub New()
+        ' The calls looked up here are entered at home, not portable, whatever a test before set.
+        OperatingPortable = False
+    End Sub
+
     Private Sub Run(Name As String, ParamArray Args() As Object)
         GetType(FormMm).GetMethod(Name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Mm, Args)
     End Sub
