@@ -43,9 +43,6 @@ Partial Public Class FormFd
     Friend WithEvents FolderBrowserDialog1 As FolderBrowserDialog
     Friend WithEvents LabBlkLine As Label
 
-    ''' <summary>
-    ''' With one As clause at the end, every name in the list gets that type; none is Object.
-    ''' </summary>
     Dim BitMapFdUsMap As Bitmap
 
     Dim GraphicFdUsMap As Graphics

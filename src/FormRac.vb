@@ -619,8 +619,7 @@ ExitPoint:
       Dim CdVa As Integer
       Dim SgInd As Integer
 
-      If ReturnCode = "" Then ReturningToFormMmFrom = "Other-RacBmQrz"
-      If ReturnCode <> "" Then ReturningToFormMmFrom = "Other-RacBmQrz"
+      ReturningToFormMmFrom = "Other-RacBmQrz"
 
       SgInd = ButtonExit.Text.IndexOf("remove", StringComparison.CurrentCultureIgnoreCase)
       If SgInd >= 0 Then

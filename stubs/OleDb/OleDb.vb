@@ -36,8 +36,8 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         ''' <summary>
-        ''' A statement that is not finalized keeps its lock on the file after Close, so every
-        ''' command made on this connection is disposed first.
+        ''' A statement that is not finalized keeps its lock on the file after Close, so the command
+        ''' of every reader still open on this connection is disposed first.
         ''' </summary>
         Public Sub Close()
             For Each Cmd As SqliteCommand In Commands
@@ -105,7 +105,6 @@ Namespace Global.System.Data.OleDb
 
         Friend Function MakeSqliteCommand() As SqliteCommand
             Dim Cmd As New SqliteCommand(CommandText, Connection.Sqlite)
-            Connection.Commands.Add(Cmd)
             For Each Value As Object In Parameters.Values
                 Cmd.Parameters.Add(New SqliteParameter With {.Value = Value})
             Next
@@ -114,12 +113,12 @@ Namespace Global.System.Data.OleDb
 
         Public Function ExecuteReader() As OleDbDataReader
             Dim Cmd As SqliteCommand = MakeSqliteCommand()
+            Connection.Commands.Add(Cmd)
             Return New OleDbDataReader(Cmd.ExecuteReader(), Cmd, Connection)
         End Function
 
         Public Function ExecuteNonQuery() As Integer
             Using Cmd As SqliteCommand = MakeSqliteCommand()
-                Connection.Commands.Remove(Cmd)
                 Return Cmd.ExecuteNonQuery()
             End Using
         End Function
@@ -196,7 +195,7 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Function Fill(ByVal Table As DataTable) As Integer
-            Using Rdr As SqliteDataReader = SelectCommand.MakeSqliteCommand().ExecuteReader()
+            Using Cmd As SqliteCommand = SelectCommand.MakeSqliteCommand(), Rdr As SqliteDataReader = Cmd.ExecuteReader()
                 Table.Load(Rdr)
             End Using
             Return Table.Rows.Count
