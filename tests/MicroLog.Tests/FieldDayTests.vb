@@ -14,9 +14,7 @@ Public Class FieldDayTests
     ''' 20 m phone and "2A MO" as the defaults.
     ''' </summary>
     Private Sub OpenFieldDay(ParamArray Contacts As String())
-        Dim Pictures = Directory.GetFiles(ProgramDir, "*.jpg").Select(Function(F) Path.GetFileName(F))
-        Dim Dir As String = ScratchDirWith({"UsVeCb", "DxCb", "OthS", "SkelLog"}.Concat(Pictures).ToArray())
-        Directory.SetCurrentDirectory(Dir)
+        Directory.SetCurrentDirectory(ScratchProgramDir())
         DetermineTypeOfRun()
         Dim Sql As String = "UPDATE LogDefaultsTable SET DefBand = '20 m', DefMode = 'phone', FdDefMyClass = '2A', FdDefMySect = 'MO', FdDefMyReptToHim = '2A MO';"
         For N As Integer = 0 To Contacts.Length - 1

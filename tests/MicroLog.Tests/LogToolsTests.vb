@@ -21,11 +21,7 @@ Public Class LogToolsTests
     End Sub
 
     Public Sub New()
-        Dim Dir As String = ScratchDirWith("UsVeCb", "DxCb", "OthS", "SkelLog")
-        For Each Jpg As String In Directory.GetFiles(ProgramDir, "*.jpg")
-            File.Copy(Jpg, Path.Combine(Dir, Path.GetFileName(Jpg)))
-        Next
-        Directory.SetCurrentDirectory(Dir)
+        Directory.SetCurrentDirectory(ScratchProgramDir())
         DetermineTypeOfRun()
         FillStateNameEtcArrays()
         GetProgramDefaultsFromOthDb()

@@ -11,11 +11,7 @@ Public Class MainWindowTests
     Private Mm As FormMm
 
     Public Sub New()
-        Dim Names As New List(Of String) From {"UsVeCb", "DxCb", "OthS", "SkelLog"}
-        For Each Jpg As String In Directory.GetFiles(ProgramDir, "*.jpg")
-            Names.Add(Path.GetFileName(Jpg))
-        Next
-        Directory.SetCurrentDirectory(ScratchDirWith(Names.ToArray))
+        Directory.SetCurrentDirectory(ScratchProgramDir())
         AddHandler Answerer.Tick, AddressOf AnswerTheBox
         ReturningToFormMmFrom = ""
         ' The log starts empty, so the start shows its "set your defaults" note.

@@ -11,9 +11,7 @@ Public Class PanesAwardsSetupHelpTests
     ''' each one call, band, mode, state and confirmed flag.
     ''' </summary>
     Private Function StartMainWindow(ParamArray Contacts As String()()) As FormMm
-        Dim Names As String() = Directory.GetFiles(ProgramDir).Select(Function(F) Path.GetFileName(F)).
-            Where(Function(N) Path.GetExtension(N) = "" Or Path.GetExtension(N) = ".jpg" Or N = "Manual.txt").ToArray()
-        Directory.SetCurrentDirectory(ScratchDirWith(Names))
+        Directory.SetCurrentDirectory(ScratchProgramDir())
         DetermineTypeOfRun()
         Using Cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & FullNameOfCurrentLogOpen)
             Cn.Open()

@@ -20,6 +20,16 @@ Module TestFiles
     End Function
 
     ''' <summary>
+    ''' A scratch folder laid out as the program folder the start needs: the databases it copies,
+    ''' the pictures and the manual.
+    ''' </summary>
+    Public Function ScratchProgramDir() As String
+        Dim Names As New List(Of String) From {"UsVeCb", "DxCb", "OthS", "SkelLog", "Manual.txt"}
+        Names.AddRange(Directory.GetFiles(ProgramDir, "*.jpg").Select(Function(F) Path.GetFileName(F)))
+        Return ScratchDirWith(Names.ToArray)
+    End Function
+
+    ''' <summary>
     ''' Makes an SQLite file from SQL text, as the build makes the program's database files.
     ''' </summary>
     Public Sub MakeDbFile(DbFile As String, Sql As String)
