@@ -71,7 +71,7 @@ Public Class FormRigI
             RigContExtractFreqFromCpData(FreqIn, BandIn, ModeIn, FreqInError)
 
             If FreqIn.Length < 1 Then
-                FreqIn = "no response"
+                LabFreq.Text = "no response"
             Else
                 ' Frequency text is cut to 12 characters.
                 If FreqIn.Length > 12 Then FreqIn = FreqIn.Substring(0, 12)
@@ -502,7 +502,7 @@ Public Class FormRigI
             '   just because the radio has been turned off while MicroLog was still accessing it
             '  after the Exit button is clicked, we will not be using the rig-interface until 
             '   we return here (FormRigI) where the enable button will need to be clicked
-            Const RigNotWorking As String = "not working"
+            Const RigNotWorking As String = "no response"
             If TestFreqVar = "" Or TestFreqVar = RigNotWorking Then RigContEnabledYn = "N"
             If TestModeVar = "" Or TestModeVar = RigNotWorking Then RigContEnabledYn = "N"
 

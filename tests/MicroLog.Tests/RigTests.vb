@@ -25,6 +25,9 @@ Public Class RigTests
             P.WaitForExit()
         Next
         If Directory.Exists(LineDir) Then Directory.Delete(LineDir, True)
+        MicroLog.My.MyProject.Forms.FormMm = Nothing
+        ReturningToFormMmFrom = ""
+        RigContEnabledYn = "N"
     End Sub
 
     ''' <summary>
@@ -163,6 +166,46 @@ Public Class RigTests
             Assert.Equal("no response", Form.LabFreq.Text)
             Assert.Equal("no response", Form.LabMode.Text)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The rig window opened from the started program (other stuff, rig interface) on an Icom
+    ''' setting saved as enabled, then left with its exit button once both boxes show what the
+    ''' radio (answering at 5E only) said.
+    ''' </summary>
+    <Theory>
+    <InlineData("5E", "Y")>
+    <InlineData("70", "N")>
+    Public Sub ExitKeepsTheInterfaceEnabledOnlyWhenTheRadioAnswered(Addr As String, Saved As String)
+        ' The program folder is the current directory, where the line's COM7 is too.
+        StartLine("icom:5E 14035000 cw")
+        For Each F As String In Directory.GetFiles(ScratchProgramDir())
+            File.Copy(F, Path.Combine(LineDir, Path.GetFileName(F)))
+        Next
+        Dim Notes As Integer = 0
+        Using Answerer As New Timer With {.Interval = 100, .Enabled = True}
+            AddHandler Answerer.Tick, Sub()
+                                          For Each Box As FormMesB In Application.OpenForms.OfType(Of FormMesB)().ToList
+                                              Notes += 1
+                                              Box.ButtonCancel.PerformClick()
+                                          Next
+                                      End Sub
+            ' The empty log's start note.
+            MicroLog.My.MyProject.Forms.FormMm.Show()
+            Notes = 0
+            RigContRigType = "Icom" : RigContCommPort = "COM7" : RigContBaudRate = "9600" : RigContParity = "None"
+            RigContDataBits = "8" : RigContStopBits = "1" : RigContRigAddr = Addr : RigContEnabledYn = "Y"
+            MicroLog.My.MyProject.Forms.FormMm.ButtonOther.PerformClick()
+            MicroLog.My.MyProject.Forms.FormOthr.ButtonRigI.PerformClick()
+            Dim Rig As FormRigI = MicroLog.My.MyProject.Forms.FormRigI
+            Dim Until As Date = Now.AddSeconds(8)
+            Do Until Rig.LabFreq.Text <> "" And Rig.LabMode.Text <> "" Or Now > Until
+                Application.DoEvents()
+            Loop
+            Rig.ButtonExit.PerformClick()
+        End Using
+        Assert.Equal("~Icom~COM7~9600~None~8~1~" & Addr & "~" & Saved, DbValue(FullNameOfCurrentLogOpen, "SELECT LogDefRigContFields FROM LogDefaultsTable"))
+        Assert.Equal(If(Saved = "Y", 1, 0), Notes)
     End Sub
 
 End Class
