@@ -116,6 +116,10 @@ Partial Public Class FormDet
                     TempLongitudeXmtrLoc = TempStringX
                     TbLong.Text = TempStringX
                 End If
+                ' As for the latitude, the bearing and distance follow the new pair.
+                Dim HoldBearing As String = BearingXmtrLoc, HoldDistance As String = DistanceXmtrLoc
+                CalcBearingAndDist(TempLatitudeXmtrLoc, TempLongitudeXmtrLoc, TempBearingXmtrLoc, TempDistanceXmtrLoc)
+                BearingXmtrLoc = HoldBearing : DistanceXmtrLoc = HoldDistance
                 TbTop.Select()
 
             ElseIf HadFocus = "TbItuZone" Then
