@@ -504,14 +504,12 @@ Partial Public Class FormDet
     End Sub
 
     ''' <summary>
-    ''' Enter is turned into a Tab so focus moves along the TabIndex order set in SetTabOrder.
+    ''' Enter moves the focus as Tab does, along the TabIndex order set in SetTabOrder.
     ''' </summary>
     Private Sub FormDet_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Try
             If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Tab Then
-                ' SendKeys works on whichever window has the focus when the keystroke is
-                ' processed.
-                SendKeys.Send("{TAB}")
+                SelectNextControl(ActiveControl, True, True, True, True)
             End If
         Catch ex As Exception
             Dim strErrorMsg As String

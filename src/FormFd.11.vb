@@ -202,7 +202,7 @@ exit_lab:
         '   this lets the [Enter] key act as the [Tab] key
         Try
             If e.KeyCode = Keys.Return Or e.KeyCode = Keys.Tab Then
-                SendKeys.Send("{TAB}")
+                SelectNextControl(ActiveControl, True, True, True, True)
             End If
         Catch ex As Exception
             MessageBoxText = "FormFd  ..  KeyDown" & vbNewLine & vbNewLine & ex.Message.ToString

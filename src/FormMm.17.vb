@@ -150,7 +150,7 @@ ModeComboChangeExit:
     End Sub
     ''' <summary>
     ''' Needs KeyPreview = True so keys reach the form before the focused control. Enter and Tab
-    ''' both send a Tab, so Enter moves to the next field like Tab does.
+    ''' both move to the next control in tab order, so Enter moves to the next field like Tab does.
     ''' </summary>
     Private Sub FormMm_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
 
@@ -161,7 +161,7 @@ ModeComboChangeExit:
             '   This is otherwise done for each textbox as they arise, but here if you do that the arrow key moves
             '   onto the next textbox ... rendering the text selection to lost (and this annoys me) KEEP
 
-            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Tab Then SendKeys.Send("{TAB}")
+            If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.Tab Then SelectNextControl(ActiveControl, True, True, True, True)
 
             ' Ctrl+C copies the whole callsign, untrimmed, whichever control has focus and
             ' whatever text is selected. With a blank callsign the clipboard is left alone.

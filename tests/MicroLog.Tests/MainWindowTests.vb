@@ -207,7 +207,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub AnEditedLatitudeGivesTheBearingThatIsPosted()
+    Public Sub AnEditedLatitudeOrLongitudeGivesTheBearingThatIsPosted()
         DefMyLatitude = "37.2" : DefMyLongitude = "-93.3"
         Enter("GM4QZX")
         Assert.Equal("40 NE", BearingXmtrLoc)
@@ -221,6 +221,21 @@ Public Class MainWindowTests
         Det.ButtonPost.PerformClick()
         Assert.Equal("45 NE", BearingXmtrLoc)
         Assert.Equal("4268", DistanceXmtrLoc)
+        Det = Details()
+        Key(Det.TbLong, "3.40", Det.TbItuZone)
+        Det.ButtonPost.Select()
+        Det.ButtonPost.PerformClick()
+        Assert.Equal("43 NE", BearingXmtrLoc)
+        Assert.Equal("4520", DistanceXmtrLoc)
+    End Sub
+
+    <Fact>
+    Public Sub EnterMovesToTheNextBoxAndLooksTheCallUp()
+        Mm.TbCall.Select()
+        Mm.TbCall.Text = "w1qzx"
+        Raise(Mm, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Same(Mm.TbNotes, Mm.ActiveControl)
+        Assert.Contains("Alice Example", Mm.LabNaAdr.Text)
     End Sub
 
     <Fact>
