@@ -78,7 +78,7 @@ Partial Public Class FormDet
             LabCallX.Width = LabCallX.Width * ScrWidRatio
             LabCallX.Height = RowHt
             CheckBoxVanCall.Top = LabCall.Top + 1              'center with TB center
-            CheckBoxVanCall.Left = LabCallX.Left + LabCall.Width + 2 * FormColSpace
+            CheckBoxVanCall.Left = LabCallX.Left + LabCallX.Width + 2 * FormColSpace
             CheckBoxVanCall.Font = Fnt10
             CheckBoxVanCall.Width = CheckBoxVanCall.Width * ScrWidRatio
             CheckBoxVanCall.Height = RowHt
