@@ -501,12 +501,12 @@ Partial Public Class FormDet
                 Me.Text = PrevFocus
                 '
             ElseIf ActiveControl.Name = "Tb1010" Then
-                PrevDisplayedValue = TbCqZone.Text.Trim
+                PrevDisplayedValue = Tb1010.Text.Trim
                 PrevFocus = "     Ten-Ten International .. promotes activity on 10-meters."
                 Me.Text = PrevFocus
                 '
             ElseIf ActiveControl.Name = "TbFist" Then
-                PrevDisplayedValue = TbCqZone.Text.Trim
+                PrevDisplayedValue = TbFist.Text.Trim
                 PrevFocus = "     The International Morse Preservation Society .. promotes the use of morse code."
                 Me.Text = PrevFocus
                 '
@@ -527,7 +527,7 @@ Partial Public Class FormDet
                 Me.Text = PrevFocus
                 '
             ElseIf ActiveControl.Name = "TbQcwa" Then
-                PrevDisplayedValue = TbCqZone.Text.Trim
+                PrevDisplayedValue = TbQcwa.Text.Trim
                 PrevFocus = "     Quarter Century Wireless Association .. A ham organization for hams who were licensed 25 years ago."
                 Me.Text = PrevFocus
                 '
