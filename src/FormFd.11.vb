@@ -111,8 +111,10 @@ CkModeXXX:
                 NewlySelBandChartFileNameWithExt = PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & ArrBandCharts(NewlySelComboBandIndex)
                 ' A missing or unreadable chart file throws here and ends in
                 ' CommonErrorAbortRoutine.
+                Dim OldBitMapFdBand As Bitmap = BitMapFdBand
                 BitMapFdBand = New Bitmap(NewlySelBandChartFileNameWithExt)
                 DispBandChart()
+                If OldBitMapFdBand IsNot Nothing AndAlso OldBitMapFdBand IsNot BitMapFdBand Then OldBitMapFdBand.Dispose()
             Else
             End If
 
