@@ -341,7 +341,7 @@ Partial Public Class FormFd
                 If TypeStation = "" Then
                     TestStr = BmaDbFieldArray(3)
                     ' Only the first character of field 3, upper-cased, selects the type.
-                    TestStr = TestStr.Substring(0, 1).ToUpper
+                    If TestStr.Length > 0 Then TestStr = TestStr.Substring(0, 1).ToUpper
                     If TestStr = "I" Then TypeStation = "Individual"
                     ' BMA marks a club with 'B', while Qrz uses 'C', so both map to "Club".
                     If TestStr = "B" Then TypeStation = "Club"                  '   BMA uses 'B', while Qrz uses 'C' for club calls.
@@ -590,7 +590,7 @@ Partial Public Class FormFd
                     PrevCall = TestStr
                 End If
                 If VanityCallYn = "" Then
-                    TestStr = RacDbFieldArray(21)
+                    TestStr = RacDbFieldArray(22)
                     ' Any value other than "T" is stored as blank, so VanityCallYn stops counting
                     ' as empty after this step even when nothing was found.
                     If TestStr <> "T" Then TestStr = ""
