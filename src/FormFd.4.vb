@@ -18,6 +18,8 @@ Partial Public Class FormFd
 
             ' "new" reloads the map from its file. Any other value copies the image now in the
             ' picture box, keeping whatever has been drawn on it.
+            Dim OldBitMap As Image = BitMapFdUsMap
+            Dim OldGraphic As Graphics = GraphicFdUsMap
             If ImageX = "new" Then
                 BitMapFdUsMap = New Bitmap(FullNameOfFdUsMap)
             Else
@@ -28,6 +30,8 @@ Partial Public Class FormFd
             ' interpolation mode affects scaled draws only.
             GraphicFdUsMap = Graphics.FromImage(BitMapFdUsMap)
             GraphicFdUsMap.InterpolationMode = InterpolationMode.HighQualityBicubic
+            If OldGraphic IsNot Nothing Then OldGraphic.Dispose()
+            If OldBitMap IsNot Nothing AndAlso OldBitMap IsNot PicBoxUsMap.Image Then OldBitMap.Dispose()
 
         Catch ex As Exception
             Dim ExStr As String = ex.Message.ToString
@@ -42,6 +46,8 @@ Partial Public Class FormFd
 
         Try
 
+            Dim OldBitMap As Image = BitMapFdVeMap
+            Dim OldGraphic As Graphics = GraphicFdVeMap
             If ImageX = "new" Then
                 BitMapFdVeMap = New Bitmap(FullNameOfFdVeMap)
             Else
@@ -50,6 +56,8 @@ Partial Public Class FormFd
 
             GraphicFdVeMap = Graphics.FromImage(BitMapFdVeMap)
             GraphicFdVeMap.InterpolationMode = InterpolationMode.HighQualityBicubic
+            If OldGraphic IsNot Nothing Then OldGraphic.Dispose()
+            If OldBitMap IsNot Nothing AndAlso OldBitMap IsNot PicBoxVeMap.Image Then OldBitMap.Dispose()
 
         Catch ex As Exception
             Dim ExStr As String = ex.Message.ToString
@@ -64,6 +72,8 @@ Partial Public Class FormFd
 
         Try
 
+            Dim OldBitMap As Image = BitMapFdWoMap
+            Dim OldGraphic As Graphics = GraphicFdWoMap
             If ImageX = "new" Then
                 BitMapFdWoMap = New Bitmap(FullNameOfFdWoMap)
             Else
@@ -72,6 +82,8 @@ Partial Public Class FormFd
 
             GraphicFdWoMap = Graphics.FromImage(BitMapFdWoMap)
             GraphicFdWoMap.InterpolationMode = InterpolationMode.HighQualityBicubic
+            If OldGraphic IsNot Nothing Then OldGraphic.Dispose()
+            If OldBitMap IsNot Nothing AndAlso OldBitMap IsNot PicBoxWoMap.Image Then OldBitMap.Dispose()
 
         Catch ex As Exception
             Dim ExStr As String = ex.Message.ToString
@@ -342,6 +354,7 @@ ExitDetermineSection:
 
             Dim Graphic As Graphics = Graphics.FromImage(BitMapFdBand)
             Graphic.InterpolationMode = InterpolationMode.HighQualityBicubic
+            Graphic.Dispose()
             ' BitMapFdBand must already be loaded before this runs. Otherwise FromImage throws and
             ' the error routine runs.
             PicBoxBandChart.Image = BitMapFdBand
@@ -516,8 +529,11 @@ ExitDetermineSection:
             Dim TempMap As New Bitmap(FullNameOfFdUsMap)
             Dim Graphic As Graphics = Graphics.FromImage(TempMap)
             Graphic.InterpolationMode = InterpolationMode.HighQualityBicubic
+            Graphic.Dispose()
 
+            Dim OldMap As Image = PicBoxUsMap.Image
             PicBoxUsMap.Image = TempMap
+            If OldMap IsNot Nothing AndAlso OldMap IsNot BitMapFdUsMap Then OldMap.Dispose()
             ModifyUsMapPicBox("paint")
 
         Catch ex As Exception
@@ -536,8 +552,11 @@ ExitDetermineSection:
             Dim TempMap As New Bitmap(FullNameOfFdVeMap)
             Dim Graphic As Graphics = Graphics.FromImage(TempMap)
             Graphic.InterpolationMode = InterpolationMode.HighQualityBicubic
+            Graphic.Dispose()
 
+            Dim OldMap As Image = PicBoxVeMap.Image
             PicBoxVeMap.Image = TempMap
+            If OldMap IsNot Nothing AndAlso OldMap IsNot BitMapFdVeMap Then OldMap.Dispose()
             ModifyVeMapPicBox("paint")
 
         Catch ex As Exception
@@ -556,8 +575,11 @@ ExitDetermineSection:
             Dim TempMap As New Bitmap(FullNameOfFdWoMap)
             Dim Graphic As Graphics = Graphics.FromImage(TempMap)
             Graphic.InterpolationMode = InterpolationMode.HighQualityBicubic
+            Graphic.Dispose()
 
+            Dim OldMap As Image = PicBoxWoMap.Image
             PicBoxWoMap.Image = TempMap
+            If OldMap IsNot Nothing AndAlso OldMap IsNot BitMapFdWoMap Then OldMap.Dispose()
             ModifyWoMapPicBox("paint")
 
         Catch ex As Exception
