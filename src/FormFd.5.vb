@@ -362,7 +362,6 @@ Partial Public Class FormFd
             QrzErrorMessage = ""
             Dim ErrorMsgStart, ErrorMsgEnd As Integer
             Dim FieldValue As String
-            Dim TempClass As String = ""
             Dim TempCodes As String = ""
             FieldValue = ""
             '
@@ -390,15 +389,15 @@ Partial Public Class FormFd
             QrzUrl += TheCall
             QrzErrorMessage = "Unable to connect to QRZ"
             Dim WReq As System.Net.WebRequest = System.Net.WebRequest.Create(QrzUrl)
-            Dim Wresp As System.Net.WebResponse = WReq.GetResponse()
-            QrzErrorMessage = "Unable to access the QRZ database"
-            Dim WStream As System.IO.Stream = Wresp.GetResponseStream()
-            QrzErrorMessage = "Unable to process the data returned from QRZ"
-            Dim WReader As New System.IO.StreamReader(WStream)
-            DataFromQrzWebSite = WReader.ReadToEnd()
-            WReader.Close()
-            WStream.Close()
-            Wresp.Close()
+            Using Wresp As System.Net.WebResponse = WReq.GetResponse()
+                QrzErrorMessage = "Unable to access the QRZ database"
+                Using WStream As System.IO.Stream = Wresp.GetResponseStream()
+                    QrzErrorMessage = "Unable to process the data returned from QRZ"
+                    Using WReader As New System.IO.StreamReader(WStream)
+                        DataFromQrzWebSite = WReader.ReadToEnd()
+                    End Using
+                End Using
+            End Using
             DataFromQrzWebSite = DataFromQrzWebSite.Replace(Chr(34), "`").Trim
             '
             QrzErrorMessage = "Unable to process the data returned from QRZ"
@@ -419,11 +418,11 @@ Partial Public Class FormFd
                 ' RecInQrzDbYn still "N".
                 If ErrorMsgStart > 0 Then Exit Sub
                 ErrorMsgStart = DataFromQrzWebSite.IndexOf("Invalid session key", StringComparison.CurrentCultureIgnoreCase)
-                If ErrorMsgStart > 0 Then QrzErrorMessage = "Your QRZ session key was invalid - you may need to logon to QRZ again"
+                If ErrorMsgStart > 0 Then QrzErrorMessage = "Your QRZ session key was invalid - you may need to logon to QRZ again" : Exit Sub
                 ErrorMsgStart = DataFromQrzWebSite.IndexOf("Session Timeout", StringComparison.CurrentCultureIgnoreCase)
-                If ErrorMsgStart > 0 Then QrzErrorMessage = "Your QRZ website session has timed out - you may need to logon to QRZ again"
+                If ErrorMsgStart > 0 Then QrzErrorMessage = "Your QRZ website session has timed out - you may need to logon to QRZ again" : Exit Sub
             End If
-            ' This replaces any error text set above. A failure before the callsign block is found
+            ' This replaces any other error text set above. A failure before the callsign block is found
             ' reports this generic message.
             QrzErrorMessage = " Unable to process the data returned from QRZ"
             '
@@ -497,7 +496,7 @@ Partial Public Class FormFd
             QrzDbFieldArray(20) = FieldValue
             ExtractQrzField("class", FieldValue)   '"Class"
             FieldValue = FieldValue.ToUpper
-            QrzDbFieldArray(21) = TempClass
+            QrzDbFieldArray(21) = FieldValue
             ExtractQrzField("codes", FieldValue)  '"Codes"
             FieldValue = FieldValue.ToUpper
             QrzDbFieldArray(22) = FieldValue
