@@ -120,7 +120,7 @@ Partial Public Class FormFd
             RacDbFieldArray(1) = TransferVarA
 
             TransferVarA = JgCap(RacDbFieldArray(2)).Trim    'fc-name-addr
-            RacRecFcNameAddr = TransferVarA.Replace(",", ", ")
+            TransferVarA = TransferVarA.Replace(",", ", ")
             RacRecFcNameAddr = TransferVarA
             RacDbFieldArray(2) = TransferVarA
 
