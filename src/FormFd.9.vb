@@ -628,9 +628,15 @@ CloseTheDb:
 
             ' Image.FromFile throws if a map file is missing or unreadable, which ends the layout
             ' in the Catch.
-            BitMapFdUsMap = New Bitmap(Image.FromFile(FullNameOfFdUsMap))
-            BitMapFdVeMap = New Bitmap(Image.FromFile(FullNameOfFdVeMap))
-            BitMapFdWoMap = New Bitmap(Image.FromFile(FullNameOfFdWoMap))
+            Using ImgUs As Image = Image.FromFile(FullNameOfFdUsMap)
+                BitMapFdUsMap = New Bitmap(ImgUs)
+            End Using
+            Using ImgVe As Image = Image.FromFile(FullNameOfFdVeMap)
+                BitMapFdVeMap = New Bitmap(ImgVe)
+            End Using
+            Using ImgWo As Image = Image.FromFile(FullNameOfFdWoMap)
+                BitMapFdWoMap = New Bitmap(ImgWo)
+            End Using
 
             PicBoxUsMap.Top = ChkBoxSat.Top + ChkBoxSat.Height + (2 * FormRowSpace)
             PicBoxUsMap.Left = LabCall.Left
