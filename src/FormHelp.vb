@@ -63,9 +63,12 @@ Public Class FormHelp
                 PrintAty += SingleLineHeight
                 pointXY = New PointF(PrintAtx, PrintAty)
             Next
+            brushBlack.Dispose()
+            SystemFont.Dispose()
             ' ---------------------------------- restore the screen-display font
             If CourierFontExists Then _
                 SystemFont = New System.Drawing.Font(FontNameToUse, FontSize)
+            SystemFont.Dispose()
             ' -------------- just in case the next print job is a different font
             '                  (not sure if this is as necessary as I thought)
             PrintDocumentX.Dispose()
@@ -297,7 +300,7 @@ FinishedAllLines:
             ' ------------ display the text if the length is 20 characters or more
             If DisplayLength >= 20 Then
                 ' The text starts right after the 5-character code.
-                TbNotes.Text = TotalManual.Substring(StartPos + 5, DisplayLength)
+                TbNotes.Text = TotalManual.Substring(StartPos + 5, DisplayLength - 5)
                 ' ------ turn the print button back on if during exploration we
                 '       tried to print an empty title and automatically de-activated
                 ButtonPrint.Enabled = True
