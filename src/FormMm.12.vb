@@ -105,6 +105,8 @@ Ce:         ' Cursor Enter TbCall Box, and on leaving the tbCall Box
 
             RedDotVeMapStTop = 0
             RedDotVeMapStLeft = 0
+            RdStX = 0
+            RdStY = 0
 
             ' Both coordinates are needed, and without them only the province dot is shown.
             If LatitudeXmtrLoc = "" Or LongitudeXmtrLoc = "" Then GoTo Showmap
@@ -241,7 +243,7 @@ FinalMapXit:
 #Region "Get-Nunber-Of-Recs-In-CurrentLog"
 
     ''' <summary>
-    ''' The CurLog parameter shadows the form field of the same name. There is no Try, so open or
+    ''' The CurLog parameter shadows the form field of the same name. There is no Catch, so open or
     ''' query errors propagate to the caller.
     ''' </summary>
     Private Sub GetNunRecsInCurLogDb(ByVal CurLog As String)
@@ -254,16 +256,20 @@ FinalMapXit:
         ' string as given.
         AccessDatabaseEngineLoc = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + CurLog
         AccessDatabaseEngine = New OleDbConnection(AccessDatabaseEngineLoc)
+        Try
         AccessDatabaseEngine.Open()
 
         GetNumberOfRecsSql = "SELECT count(*) FROM HamLogTable"
-        Dim ComOfDbObj As OleDbCommand = New OleDbCommand(GetNumberOfRecsSql, AccessDatabaseEngine)
+        Using ComOfDbObj As OleDbCommand = New OleDbCommand(GetNumberOfRecsSql, AccessDatabaseEngine)
         ' COUNT(*) always returns one value, which is 0 for an empty table.
         NunOfRecsAsText = ComOfDbObj.ExecuteScalar.ToString
         NumberOfRecordsInLog = CInt(NunOfRecsAsText)
+        End Using
 
+        Finally
         AccessDatabaseEngine.Close()
         AccessDatabaseEngine.Dispose()
+        End Try
     End Sub
 
 #End Region
