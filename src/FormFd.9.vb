@@ -255,11 +255,11 @@ CloseTheDb:
 
             While s.IndexOf("  ") >= 0  '  ..  remove any double, triple, qtpl, quin, etc..
 
-                ' Trim runs only while a double space remains, so input without one keeps a single
-                ' trailing space. For example, "AB!" ends as "AB ".
                 s = s.Replace("  ", " ").Trim
 
             End While
+
+            s = s.Trim
 
             Exit Sub
 

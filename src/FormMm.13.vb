@@ -366,7 +366,9 @@ L4:         TmpCand = StateCodeXmtrLoc.ToUpper()
             If TmpCand.Length <> 2 Then GoTo L5
             ' This uses the same DC fold as the recount, so the county key can match.
             If TmpCand = "DC" Then TmpCand = "MD"
-            Dim CountyScratchPad$ = TmpCand & CountyXmtrLoc
+            Dim CountyScratchPad$ = CountyXmtrLoc.Trim
+            If CountyScratchPad.Length > 16 Then CountyScratchPad = CountyScratchPad.Substring(0, 16)
+            CountyScratchPad = TmpCand & CountyScratchPad
             If CountyScratchPad.Length < 5 Then GoTo L5
             IndexOfRowXinArrayX(ArrCountiesWorked, CountyScratchPad, Ix)
             If Ix >= 0 Then
@@ -456,6 +458,7 @@ L1:             s = s & Temp2
             Do While s.IndexOf("  ") >= 0
                 s = s.Replace("  ", " ").Trim
             Loop
+            s = s.Trim
         Catch ex As Exception
             Dim exs As String = ex.Message.ToString
             MessageBoxText = "FormMm  ..  Remove-Bad-Chars-From-Rqb-Rec" &
