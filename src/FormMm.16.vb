@@ -490,6 +490,7 @@ MicroLogExit00:
             Dim StrInsert As String = "INSERT INTO HamLogTable " & SqlStmtLogFields & SqlStmtLogFieldValues
             Dim CommandInsert As New OleDbCommand(StrInsert, DbConnection2)
             CommandInsert.ExecuteNonQuery()
+            NumberOfRecordsInLog = NumberOfRecordsInLog + 1
             DbConnection2.Close()
             DbConnection2.Dispose()
 
