@@ -449,14 +449,15 @@ Partial Public Class FormMm
             Dim ColumnClickedOnThisCall As Integer = e.Column
             Dim SortOrderD As SortOrder = SortOrder.Descending
 
-            ' Same ascending/descending toggle as the left spot list, using the same
-            ' LastColSorted.
-            If ColumnClickedOnThisCall = LastColSorted Then
+            ' Same ascending/descending toggle as the left spot list, using its own
+            ' last-sorted column.
+            Static LastColSortedRight As Integer = -1
+            If ColumnClickedOnThisCall = LastColSortedRight Then
                 SortOrderD = SortOrder.Descending
-                LastColSorted = -1
+                LastColSortedRight = -1
             Else
                 SortOrderD = SortOrder.Ascending
-                LastColSorted = ColumnClickedOnThisCall
+                LastColSortedRight = ColumnClickedOnThisCall
             End If
 
             Me.ListViewRightDxSpots.ListViewItemSorter = New MyOwnListViewColSort(ColumnClickedOnThisCall, "String", SortOrderD)
