@@ -383,7 +383,7 @@ Partial Public Class FormMm
             ' to show.
             If FirstName = "" And LastName <> "" Then
                 FirstName = LastName
-                If FirstName.Length > 35 Then FirstName = FirstName.Substring(0, 34)
+                If FirstName.Length > 35 Then FirstName = FirstName.Substring(0, 35)
             End If
 
             ' An empty value means the contact was typed rather than selected, so this pass starts
