@@ -247,17 +247,22 @@ Partial Public Class FormMm
             Dim BitMapX As New Bitmap(FullNameOfDocImagesDir)                   '20140212
             Dim GraphicX As Graphics = Graphics.FromImage(BitMapX)              '20140212
             GraphicX.InterpolationMode = InterpolationMode.HighQualityBicubic
+            GraphicX.Dispose()
             ' The chosen panel content is written to the log defaults every time a chart is shown.
             ' This includes calls from DispBlowupImages, so redrawing from the defaults also saves
             ' them again.
             If LorR = "L" Then                                                  '20140212
+                Dim OldImageL As System.Drawing.Image = PicBoxLeftBlowUpInside.Image
                 PicBoxLeftBlowUpInside.Image = BitMapX                          '20140212
+                If LogDefMmLeftBlowupImage = "Band" AndAlso OldImageL IsNot Nothing Then OldImageL.Dispose()
                 LogDefMmLeftBlowupImage = "Band"                                '20140212
                 CreateUpdRecSetStrForSqlStmt("LogDefaultsTable")                         '20140212
                 UpdateTheLogDefaultsTable(FullNameOfCurrentLogOpen)                 '20140212
             End If                                                              '20140212
             If LorR <> "L" Then                                                 '20140212
+                Dim OldImageR As System.Drawing.Image = PicBoxRightBlowUpInside.Image
                 PicBoxRightBlowUpInside.Image = BitMapX                         '20140212
+                If LogDefMmRightBlowupImage = "Band" AndAlso OldImageR IsNot Nothing Then OldImageR.Dispose()
                 LogDefMmRightBlowupImage = "Band"                                '20140212
                 CreateUpdRecSetStrForSqlStmt("LogDefaultsTable")                         '20140212
                 UpdateTheLogDefaultsTable(FullNameOfCurrentLogOpen)                 '20140212
