@@ -15,6 +15,9 @@ Partial Public Class FormMm
     Private Sub DispDxSpots(ByVal LorR As String)                           'load the dx spots from the internet into the left or right list view
 
         Dim Item As ListViewItem                                            'an item for the list view box
+        Dim WebResponse As WebResponse = Nothing
+        Dim WebStream As Stream = Nothing
+        Dim WebReader As StreamReader = Nothing
 
         Try
 
@@ -124,9 +127,9 @@ Partial Public Class FormMm
             ' The timeout is 5000 ms for GetResponse. A slow or unreachable site throws into the
             ' Catch.
             myWebRequest.Timeout = 5000
-            Dim WebResponse As WebResponse = myWebRequest.GetResponse()
-            Dim WebStream As Stream = WebResponse.GetResponseStream()
-            Dim WebReader As New StreamReader(WebStream)
+            WebResponse = myWebRequest.GetResponse()
+            WebStream = WebResponse.GetResponseStream()
+            WebReader = New StreamReader(WebStream)
             Dim WebText As String
             WebText = WebReader.ReadToEnd()
             ' A body under 50 characters is treated as a failed download and shows "no data
@@ -190,9 +193,9 @@ Partial Public Class FormMm
 
                 Dim AllColsInCurrentRow As String
                 AllColsInCurrentRow = AllRows(RowPos).Trim
-                ' A short row ends the whole row loop, not just this row, and jumps straight to
-                ' sorting. Rows after it are never read.
-                If AllColsInCurrentRow.Length < 20 Then GoTo SortSpots
+                ' A short row ends the whole row loop, not just this row, and jumps to restoring
+                ' the saved call info and then sorting. Rows after it are never read.
+                If AllColsInCurrentRow.Length < 20 Then GoTo RestoreCallInfo
 
                 'remove beacon's extra '-@', replace with blank
                 AllColsInCurrentRow = AllColsInCurrentRow.Replace("-@", "  ")
@@ -282,13 +285,19 @@ Partial Public Class FormMm
                     Band = "6 m"
                     Mode = "cw"
                 End If
-                If OnePos >= 50100 And OnePos <= 54000 Then Mode = "phone"
+                If OnePos >= 50100 And OnePos <= 54000 Then
+                    Band = "6 m"
+                    Mode = "phone"
+                End If
 
                 If OnePos >= 144000 And OnePos <= 144100 Then
                     Band = "2 m"
                     Mode = "cw"
                 End If
-                If OnePos >= 144100 And OnePos <= 148000 Then Mode = "phone"
+                If OnePos >= 144100 And OnePos <= 148000 Then
+                    Band = "2 m"
+                    Mode = "phone"
+                End If
 
                 If OnePos >= 222000 And OnePos <= 225000 Then
                     Band = "1.25 m"
@@ -435,6 +444,8 @@ EndLoop1:
 
             Next   'end row loop
 
+RestoreCallInfo:
+
             If TbCall.Text.Trim <> "" Then                      'put back the saved call info
                 CallEntered = LogDefCallEntered
                 OperatingPortable = LogDefOperatingPortable
@@ -506,6 +517,10 @@ DispDone:
             ' connect" row. Rows already added stay in the list.
             Dim ExceptionMessage As String = ex.Message.ToString
 
+            If WebReader IsNot Nothing Then WebReader.Close()
+            If WebStream IsNot Nothing Then WebStream.Close()
+            If WebResponse IsNot Nothing Then WebResponse.Close()
+
             If LorR = "L" Then
                 Item = ListViewLeftDxSpots.Items.Add("unable to", 0)
                 Item.SubItems.Add("connect")
@@ -573,6 +588,7 @@ DispDone:
                 Dim GreyLineMapBitmap As New Bitmap(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmGreyLineMap.jpg")       'make bitmap of the grey line map
                 Dim GreyLineMapGraphics As Graphics = Drawing.Graphics.FromImage(GreyLineMapBitmap)
                 GreyLineMapGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                GreyLineMapGraphics.Dispose()
                 PicBoxLeftBlowUpInside.Image = GreyLineMapBitmap     'show map in form window
 
                 LogDefMmLeftBlowupImage = "GrLine"         'show this image type next time
@@ -589,6 +605,7 @@ DispDone:
                 Dim GreyLineMapBitmap As New Bitmap(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmGreyLineMap.jpg")       'make bitmap of the grey line map
                 Dim GreyLineMapGraphics As Graphics = Drawing.Graphics.FromImage(GreyLineMapBitmap)
                 GreyLineMapGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                GreyLineMapGraphics.Dispose()
                 PicBoxRightBlowUpInside.Image = GreyLineMapBitmap     'show map in form window
 
                 LogDefMmRightBlowupImage = "GrLine"         'show this image type next time
@@ -661,6 +678,7 @@ DispDone:
                 Dim PicBoxBitmapClear As New Bitmap(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MsPicBoxClearLeft.jpg")       'make bitmap of the clear image
                 Dim PicBoxGraphicsClear As Graphics = Drawing.Graphics.FromImage(PicBoxBitmapClear)
                 PicBoxGraphicsClear.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                PicBoxGraphicsClear.Dispose()
                 PicBoxLeftBlowUpInside.Image = PicBoxBitmapClear     'show image in form window
 
                 LogDefMmLeftBlowupImage = "Clear"         'show this image type next time
@@ -672,6 +690,7 @@ DispDone:
                 Dim PicBoxBitmapClear As New Bitmap(PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MsPicBoxClearRight.jpg")       'make bitmap of the clear image
                 Dim PicBoxGraphicsClear As Graphics = Drawing.Graphics.FromImage(PicBoxBitmapClear)
                 PicBoxGraphicsClear.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+                PicBoxGraphicsClear.Dispose()
                 PicBoxRightBlowUpInside.Image = PicBoxBitmapClear     'show image in form window
 
                 LogDefMmRightBlowupImage = "Clear"         'show this image type next time
