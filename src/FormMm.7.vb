@@ -39,6 +39,7 @@ Partial Public Class FormMm
       Dim BitMapShack As New Bitmap(ModSubs.PathOfDocImagesDir & IO.Path.DirectorySeparatorChar & "MmMyBooks.jpg")
       Dim Gr3 As Graphics = Graphics.FromImage(BitMapShack)
       Gr3.InterpolationMode = InterpolationMode.HighQualityBicubic '.. this is the interpolation mode
+      Gr3.Dispose()
 
       If LorR = "L" Then
         Me.PicBoxLeftBlowUpInside.Image = BitMapShack
@@ -106,7 +107,7 @@ Partial Public Class FormMm
         StrTemp += ModSubs.LastName
       End If
 
-      If Not OperatingPortable Then StrTemp += " .. (home location)"
+      If Not OperatingPortable And StrTemp <> "" Then StrTemp += " .. (home location)"
 
       If ModSubs.CityHomeLoc <> "" Then
         If StrTemp <> "" Then StrTemp += " .. "
@@ -421,6 +422,8 @@ end1:
         GrGL.FillEllipse(Brushes.Yellow, XPos - 12, YPos - 12, 24, 24)
 
       End If
+
+      GrGL.Dispose()
 
       PicBoxLeftBlowUpInside.Refresh()
       PicBoxRightBlowUpInside.Refresh()
