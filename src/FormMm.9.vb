@@ -27,11 +27,9 @@ Partial Public Class FormMm
             Dim delim As Integer
             Dim TempField As String
             '
-            Dim SaveClass As String
             Dim GotClass As String
             '
             TempField = ""
-            SaveClass = ""
             GotClass = "" 'QRZ class field is not the actual license class; it contains a space-delimited list of license descriptors-- EG:  US, CAN, UK, ..
             '
             For delim = 0 To 49
@@ -58,11 +56,11 @@ Partial Public Class FormMm
             Dim WebReq As System.Net.WebRequest = System.Net.WebRequest.Create(QrzUrl)
             ' GetResponse throws on connection or HTTP failure, so the message set just above is
             ' the one shown.
-            Dim WebResp As System.Net.WebResponse = WebReq.GetResponse()
+            Using WebResp As System.Net.WebResponse = WebReq.GetResponse()
             QrzErrorMessage = "Unable to access the QRZ database"
-            Dim DataStream As System.IO.Stream = WebResp.GetResponseStream()
+            Using DataStream As System.IO.Stream = WebResp.GetResponseStream()
             QrzErrorMessage = "Unable to process the data returned from QRZ"
-            Dim QrzDataStream As New System.IO.StreamReader(DataStream)
+            Using QrzDataStream As New System.IO.StreamReader(DataStream)
             '   READ THE ENTIRE QRZ CALL BOOK RECORD AND SAVE IT IN "DataFromQrzWebSite"
             DataFromQrzWebSite = QrzDataStream.ReadToEnd()
             '   Close all of the web site connections
@@ -71,6 +69,9 @@ Partial Public Class FormMm
             DataStream.Dispose()
             WebResp.Close()
             WebResp.Dispose()
+            End Using
+            End Using
+            End Using
             '
             DataFromQrzWebSite = DataFromQrzWebSite.Replace("'"c, "`"c).Trim
             ' Every apostrophe and double quote in the whole response, tags and attributes
@@ -264,7 +265,7 @@ Partial Public Class FormMm
             '      Class
             ExtractQrzField("class", TempField)
             TempField = TempField.ToUpper
-            QrzDbFieldArray(21) = SaveClass
+            QrzDbFieldArray(21) = TempField
             '
             '       Codes
             ExtractQrzField("codes", TempField)
