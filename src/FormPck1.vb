@@ -72,7 +72,7 @@ Public Class FormPck1
         Try
             ' This is a pick box with no scroll bars, so there is only one button row.
             ' The text does not wrap around but is truncated.  
-            ' This box is capable of up to 7 buttons, but only displays if there are 2 or more buttons.
+            ' This box is capable of up to 6 buttons, but only displays if there are 2 or more buttons.
             ' Vertical scrolling is just not needed.
 
             Dim ButtonHeight As Integer
@@ -218,7 +218,7 @@ Public Class FormPck1
             LabMes.Text = MessageBoxText
             LabMes.BringToFront()
             'Just do some error checking
-            If DispPickMesBoxNumButtons < 2 Or DispPickMesBoxNumButtons > 7 Then
+            If DispPickMesBoxNumButtons < 2 Or DispPickMesBoxNumButtons > 6 Then
                 DialogResult = DialogResult.Cancel
             End If
 
