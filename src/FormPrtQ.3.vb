@@ -8,6 +8,7 @@ Partial Public Class FormPrtQ
     Inherits System.Windows.Forms.Form
 
     Private Sub CreateAnLotwFile()
+        Dim objWriter As System.IO.StreamWriter = Nothing
         Try
             LabDone.Visible = False
             Dim SelectedRecords As ListView.SelectedListViewItemCollection
@@ -60,7 +61,7 @@ Partial Public Class FormPrtQ
             ' .. Delete the destination log file if it already exists.
             If File.Exists(FullNameOfAdiFile) = True Then _
                 My.Computer.FileSystem.DeleteFile(FullNameOfAdiFile)
-            Dim objWriter As New System.IO.StreamWriter(FullNameOfAdiFile)
+            objWriter = New System.IO.StreamWriter(FullNameOfAdiFile)
 
             ' .. Emit a comment line or two.
             GetDateTime()
@@ -385,6 +386,7 @@ Rem_Exit:
             Dim ExceptionMsg As String = ex.Message.ToString()
             MessageBoxText = "FormPrtQ" & "  ..  " & "Create-An-LoTW-File" & ControlChars.NewLine _
                 & ControlChars.NewLine & ExceptionMsg
+            If objWriter IsNot Nothing Then objWriter.Close()
             CommonErrorAbortRoutine()
         End Try
     End Sub
