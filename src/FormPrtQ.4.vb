@@ -88,6 +88,7 @@ GetNewValues:
                 ' connection closed above.
                 Dim ConnectionName As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & FullNameOfCurrentLogOpen
                 Dim UpdateConnection As New OleDbConnection(ConnectionName)
+                Try
                 UpdateConnection.Open()
 
                 If NewQslValues = "-" Then
@@ -120,7 +121,9 @@ GetNewValues:
                 UpdateCmd.Parameters.AddWithValue("QsoConfirmedYn", Lr4)
                 UpdateCmd.Parameters.AddWithValue("LogRecKeyYmdHmNnnn", RecordKey)
                 UpdateCmd.ExecuteNonQuery()
+                Finally
                 UpdateConnection.Close() : UpdateConnection.Dispose()
+                End Try
 
                 NumRecsFlagged += 1
                 ' The progress label is redrawn only every 10 records to limit repaints during
@@ -515,6 +518,7 @@ ExitPrint5161:
                     ' The three-across sheet needs the 10 point size to fit 25 characters per
                     ' label; the two-across sheet uses 12 point.
                     If Label5160or5161 = "5160" Then
+                        MLfontX.Dispose()
                         MLfontX = New Font("Courier New", 10)
                     End If
 
@@ -639,6 +643,7 @@ ExitPrint5161:
             ' Any other WhatToPrint value draws nothing; the page is still sent as blank.
             If WhatToPrint = "MailingLabels" OrElse WhatToPrint = "QslCdLabels" Then
             Else
+                brush.Dispose() : MLfontX.Dispose()
                 Exit Sub
             End If
 
@@ -730,7 +735,8 @@ Print5160MailLabels:
 
 WindDown:
 
-            If CourierFontExists = True Then MLfontX = New Font(Font97, Fontsz97)
+            brush.Dispose() : MLfontX.Dispose()
+            If CourierFontExists = True Then MLfontX = New Font(Font97, Fontsz97) : MLfontX.Dispose()
             PrintDocumentX.Dispose()
             ReturnCode = "Other-Print-Mail-Labs"
 
