@@ -15,6 +15,8 @@ Partial Public Class FormPrtQ
     ''' </summary>
     Private Sub CreateAnAdiFile()
 
+        Dim OutPut As System.IO.StreamWriter = Nothing
+        Dim Connection As OleDbConnection = Nothing
         Try
             Dim LogRecsExportedCount As Long = 0
 
@@ -115,7 +117,7 @@ dDa1:       If File.Exists(FullNameOfAdiFile) Then
 
             ' The tag lengths below are String.Length counts. The writer's default encoding is
             ' UTF-8, so a length equals the byte count only when the value is plain ASCII.
-            Dim OutPut As New System.IO.StreamWriter(FullNameOfAdiFile)     '(modvbv 3.3.03) hdr ln1
+            OutPut = New System.IO.StreamWriter(FullNameOfAdiFile)     '(modvbv 3.3.03) hdr ln1
 
             GetDateTime()
 
@@ -150,7 +152,7 @@ dDa1:       If File.Exists(FullNameOfAdiFile) Then
             ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;" & "Data Source=" & FullNameOfCurrentLogOpen
 
             '------------
-            Dim Connection As New OleDbConnection(ConnectionString)
+            Connection = New OleDbConnection(ConnectionString)
             Connection.Open()
 
             '------------------------- "Cp" counts records currently displayed
@@ -189,7 +191,10 @@ dDa1:       If File.Exists(FullNameOfAdiFile) Then
                 DataReader = DbCommand.ExecuteReader()
 
                 ' A selected item with no matching row produces no output and is not counted.
-                If Not DataReader.HasRows Then GoTo Ax1
+                If Not DataReader.HasRows Then
+                    DataReader.Close()
+                    GoTo Ax1
+                End If
 
                 ' Several rows with the same key are each written as a separate record and each
                 ' counted. Either Exit While below drops the rest of this key's rows.
@@ -896,6 +901,8 @@ dDa9:       ComboTask.Enabled = True
             ButtonExit_Click(Nothing, Nothing)
 
         Catch ex As Exception
+            If OutPut IsNot Nothing Then OutPut.Dispose()
+            If Connection IsNot Nothing Then Connection.Dispose()
             Dim TextMessage As String = ex.Message.ToString
             ' MessageBoxText is filled in before CommonErrorAbortRoutine, which takes no
             ' arguments.
