@@ -174,7 +174,7 @@ Public Class FormQcrd
 
                 ' The call sign is printed in 16 point bold Courier New. The font goes back to 12
                 ' point before the text block.
-                If CourierFontExists Then FontOneDotFive = New Font("Courier New", 16, FontStyle.Bold)
+                If CourierFontExists Then FontOneDotFive.Dispose() : FontOneDotFive = New Font("Courier New", 16, FontStyle.Bold)
 
                 If WhatToPrint = "QslCards" Then
                 Else
@@ -182,7 +182,7 @@ Public Class FormQcrd
                     PointF = New System.Drawing.PointF(LeftMargin, LineTopMargin + 110)
                     e.Graphics.DrawString(Line, FontOneDotFive, SolidBrushObject, PointF)
 
-                    If CourierFontExists Then FontOneDotFive = New Font("Courier New", 12)
+                    If CourierFontExists Then FontOneDotFive.Dispose() : FontOneDotFive = New Font("Courier New", 12)
 
                     Line = "John Sample"
                     PointF = New System.Drawing.PointF(LeftMargin + 125, LineTopMargin)
@@ -272,7 +272,7 @@ Public Class FormQcrd
 
 
                 'change from "Courier New Bold font"
-                If CourierFontExists Then FontOneDotFive = New Font("Courier New", 12)
+                If CourierFontExists Then FontOneDotFive.Dispose() : FontOneDotFive = New Font("Courier New", 12)
 
                 'my name
                 Line = QcName
@@ -376,9 +376,9 @@ Public Class FormQcrd
                 LabHisCallX.Text = TheirCall
                 ' The date is expected in MM/DD/YY form, eight characters long. The year label
                 ' gets only the two-digit year, taken from positions 6 and 7.
-                LabMoX.Text = TheirMoDaYr.Substring(0, 2)
-                LabDaX.Text = TheirMoDaYr.Substring(3, 2)
-                LabYyyyX.Text = TheirMoDaYr.Substring(6, 2)
+                LabMoX.Text = TheirMoDaYr.PadRight(8).Substring(0, 2)
+                LabDaX.Text = TheirMoDaYr.PadRight(8).Substring(3, 2)
+                LabYyyyX.Text = TheirMoDaYr.PadRight(8).Substring(6, 2)
                 LabTimeX.Text = TheirTime
                 LabBaX.Text = TheirBand
                 LabModeX.Text = TheirMode
@@ -395,9 +395,12 @@ Public Class FormQcrd
             Next PrtLabNum
             'in case we want to print again
             NumLabsToPrt = 0
-            SmStartLabel = 1
+            If WhatToPrint = "QslCards" Then SmStartLabel = 1
             PrtLabIndex = 0
-            If CourierFontExists Then FontOneDotFive = New Font(PaperFontName, PaperFontSize)
+            If CourierFontExists Then FontOneDotFive.Dispose() : FontOneDotFive = New Font(PaperFontName, PaperFontSize)
+            FontOneDotFive.Dispose()
+            SolidBrushObject.Dispose()
+            MyImage.Dispose()
             PrintDocumentX.Dispose()
         Catch exImport As Exception
             Dim ExepMessage As String = exImport.Message.ToString()
@@ -872,6 +875,7 @@ Public Class FormQcrd
         Try
             ' The LostFocus handler sets ReDoLogDefaultRec whenever a card field loses focus, so
             ' fields are saved only if one was visited.
+            If TypeOf Me.ActiveControl Is TextBox Then TbSmDown_LostFocus(sender, e)
             If ReDoLogDefaultRec Then      'if the user changed fields ..
                 ArrQslCardLines(2) = QcMyCall
                 ArrQslCardLines(3) = QcName
