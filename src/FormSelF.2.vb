@@ -339,8 +339,11 @@ Partial Public Class FormSelF
 			Next
 
 			If CourierFontExists = True Then
+				CourFont.Dispose()
 				CourFont = New Font(FontName, FontSize)
 			End If
+			CourFont.Dispose()
+			StringBrush.Dispose()
 
 			'=======================================================
 			' at the end of everything , dispose of the ALLOCATION
