@@ -493,7 +493,7 @@ Partial Public Class FormSelF
 
             Next i
 
-            If NumPrtLines < 3 Then
+            If NumPrtLines < 1 Then
                 '*** do not print
             Else
                 ' Sends the lines left after the last full page.
