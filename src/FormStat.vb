@@ -397,11 +397,12 @@ Public Class FormStat
                 End If
                 '
                 Common_Value4 = DbDataReader("HisCall").ToString.Trim
-                ' The call is padded to exactly 15 so the award value always starts at offset 15
-                ' in the call entries.
-                Do Until Common_Value4.Length = 15
+                ' The call is padded or cut to exactly 15 so the award value always starts at
+                ' offset 15 in the call entries.
+                Do Until Common_Value4.Length >= 15
                     Common_Value4 = Common_Value4 & " "
                 Loop
+                If Common_Value4.Length > 15 Then Common_Value4 = Common_Value4.Substring(0, 15)
                 '
                 Common_Value5 = DbDataReader("QsoConfirmedYn").ToString.Trim
                 '
@@ -1360,11 +1361,10 @@ CreateStatsRtnErr:
                 '
             Next Ix
             '
-            ' reset the font back to what it was before
+            ' release the font and brush used for this page
 PrtArrEndsRtn:
-            If CourierFontExists = True Then
-                DrawFont = New Font(FontName, FontSize)
-            End If
+            DrawFont.Dispose()
+            BrushX.Dispose()
             '
             PrintDocumentX.Dispose()
             '
