@@ -463,7 +463,7 @@ baddate:
             gr = GrX.Substring(0, 2)
             ' Under Option Compare Text this comparison ignores case, so a lowercase locator such
             ' as "fn31" is accepted and left in lowercase.
-            If gr < "AA" Or gr > "RR" Then GoTo badgr
+            If Not (gr Like "[A-R][A-R]") Then GoTo badgr
             gr = GrX.Substring(2, 2)
             If StrIsNumber(gr, "N", "N") = False Then GoTo badgr
             Dim i As Integer
@@ -471,7 +471,7 @@ baddate:
             If i < 0 Or i > 99 Then GoTo badgr
             If grl > 4 Then
                 gr = GrX.Substring(4, 2)
-                If gr < "AA" Or gr > "XX" Then GoTo badgr
+                If Not (gr Like "[A-X][A-X]") Then GoTo badgr
             End If
             Exit Try
 
@@ -525,10 +525,11 @@ badgr:
             Dim min As Integer
 
             ' The input is not trimmed, so " 9:05" and "9:05" fail the length or colon check. A
-            ' non-numeric hour or minute such as "ab:cd" makes CInt throw, so it reaches
-            ' CommonErrorAbortRoutine instead of badtime.
+            ' non-numeric hour or minute such as "ab:cd" goes to badtime.
             If TimeEntered.Length <> 5 Then GoTo badtime
             If TimeEntered.Substring(2, 1) <> ":" Then GoTo badtime
+            If StrIsNumber(TimeEntered.Substring(0, 2), "N", "N") = False Then GoTo badtime
+            If StrIsNumber(TimeEntered.Substring(3, 2), "N", "N") = False Then GoTo badtime
 
             hh = CInt(TimeEntered.Substring(0, 2))
             min = CInt(TimeEntered.Substring(3, 2))
