@@ -673,7 +673,7 @@ try1000:
                 ' input is a latitude ..(meaning it should only have a N or S (or n or s ) at the end 
                 '                        or it is totally numeric
                 '                        and if it is N or S then reject the #-portion if it is not numeric
-                If (InStrVal.IndexOf("N") < 0 And (InStrVal.IndexOf("S") < 0)) Then
+                If (InStrVal.IndexOf("N", System.StringComparison.OrdinalIgnoreCase) < 0 And (InStrVal.IndexOf("S", System.StringComparison.OrdinalIgnoreCase) < 0)) Then
                     If IsNumeric(InStrVal) = False Then GoTo try9020
                     ' since the string value is a totallly numeric then let the number go thru
                     StrOutVal = InStrVal
@@ -694,7 +694,7 @@ try1000:
 
 try2000:
                 'input is a Longitude ..
-                If (InStrVal.IndexOf("E") < 0 And (InStrVal.IndexOf("W") < 0)) Then
+                If (InStrVal.IndexOf("E", System.StringComparison.OrdinalIgnoreCase) < 0 And (InStrVal.IndexOf("W", System.StringComparison.OrdinalIgnoreCase) < 0)) Then
                     If IsNumeric(InStrVal) = False Then GoTo try9020
                     ' since the string value is a totalLy numeric then let the number go thru
                     StrOutVal = InStrVal
