@@ -22,8 +22,8 @@ Partial Module ModSubs
             'These are the sections on the ARRL Section maps.
 
             For IxS = 0 To 99
-                Arr_Ast_ArrlSectionCode(100) = ""
-                Arr_Ast_ArrlSectionName(100) = ""
+                Arr_Ast_ArrlSectionCode(IxS) = ""
+                Arr_Ast_ArrlSectionName(IxS) = ""
             Next IxS
             ' Each block resets its counter to zero before reading, so running this sub again
             ' refills the arrays from index 0 rather than adding to them.
