@@ -408,13 +408,13 @@ UexitJg:
             'if the QRP designator is present, then get rid of it
 
             TryPrefix = ""
-            ' EndsWith, IndexOf and Replace do not follow Option Compare Text, so only an
-            ' upper-case "/QRP" is removed. Removing it drops one slash, so the slash count is
+            ' EndsWith and IndexOf are given an ignore-case comparison, so "/QRP" is removed in
+            ' any letter case. Removing it drops one slash, so the slash count is
             ' reduced and the edge-slash checks are repeated.
-            If CallEnt.EndsWith("/QRP") Then
-                TryPrefix = CallEnt.Replace("/QRP", "")
-            ElseIf CallEnt.IndexOf("/QRP/") > 0 Then
-                TryPrefix = CallEnt.Replace("/QRP/", "/")
+            If CallEnt.EndsWith("/QRP", StringComparison.OrdinalIgnoreCase) Then
+                TryPrefix = CallEnt.Substring(0, CallEnt.Length - 4)
+            ElseIf CallEnt.IndexOf("/QRP/", StringComparison.OrdinalIgnoreCase) > 0 Then
+                TryPrefix = CallEnt.Remove(CallEnt.IndexOf("/QRP/", StringComparison.OrdinalIgnoreCase), 4)
             Else
                 'continue next
             End If
