@@ -479,13 +479,13 @@ MoveErr:
                 Case Else : Exit Sub
             End Select
 
-            ' Only Icom needs an address: two to four hex characters. Parsing it later can still
-            ' overflow a byte if it has more than two significant digits.
+            ' Only Icom needs an address: two to four hex characters whose value fits in a byte.
             If RigContRigType = "Icom" Then
                 TempStr = RigContRigAddr
                 If TempStr.Length < 2 Then Exit Sub
                 If TempStr.Length > 4 Then Exit Sub
                 If Not ValidHexNumber(TempStr) Then Exit Sub
+                If Convert.ToInt32(TempStr, 16) > 255 Then Exit Sub
                 RigContRigAddr = TempStr
             End If
 
