@@ -132,13 +132,13 @@ Public Class MyOwnListViewColSort
 
         If SortAscOrDesc = SortOrder.Ascending Then
             If IsNumeric(XstrCompare) And IsNumeric(YstrCompare) Then
-                Return (Val(XstrCompare).CompareTo(Val(YstrCompare)))
+                Return (CDbl(XstrCompare).CompareTo(CDbl(YstrCompare)))
             Else
                 Return (String.Compare(XstrCompare, YstrCompare))
             End If
         ElseIf SortAscOrDesc = SortOrder.Descending Then
             If IsNumeric(XstrCompare) And IsNumeric(YstrCompare) Then
-                Return (Val(YstrCompare).CompareTo(Val(XstrCompare)))
+                Return (CDbl(YstrCompare).CompareTo(CDbl(XstrCompare)))
             Else
                 Return (String.Compare(YstrCompare, XstrCompare))
             End If
