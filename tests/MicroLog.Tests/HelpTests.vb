@@ -9,7 +9,7 @@ Public Class HelpTests
         Dim Missing As String = ""
         For I As Integer = 1 To F.ComboHelp.Items.Count - 1
             F.ComboHelp.SelectedIndex = I
-            If F.TbNotes.Text.Length < 20 Then Missing &= F.ComboHelp.Items(I).ToString & "|"
+            If F.TbNotes.Text.Length < 20 OrElse F.TbNotes.Text.Contains("~~~") Then Missing &= F.ComboHelp.Items(I).ToString & "|"
         Next
         F.Close()
         F.Dispose()

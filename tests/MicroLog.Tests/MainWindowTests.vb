@@ -172,6 +172,7 @@ Public Class MainWindowTests
         Key(Mm.TbNotes, "59 both ways", Mm.TbTheirReptToMe)
         Mm.ButtonRep.PerformClick()
         Assert.Equal(1, Rows("SELECT count(*) FROM HamLogTable WHERE HisCall = 'G4QZX' AND Notes = '59 both ways'"))
+        Assert.Equal(1, NumberOfRecordsInLog)
         SelectRow(0)
         Answer = "no" : Answerer.Enabled = True
         Mm.ButtonDel.PerformClick()
@@ -258,6 +259,8 @@ Public Class MainWindowTests
         Assert.Equal("2025-01-03", Mm.TbUtcDate.Text)
         Assert.Equal("01:30", Mm.TbUtcTime.Text)
         Key(Mm.TbUtcTime, "2575", Mm.TbNotes)
+        Assert.Equal("01:30", Mm.TbUtcTime.Text)
+        Key(Mm.TbUtcTime, "1::30", Mm.TbNotes)
         Assert.Equal("01:30", Mm.TbUtcTime.Text)
         Key(Mm.TbUtcDate, "20251302", Mm.TbNotes)
         Assert.Equal("2025-01-03", Mm.TbUtcDate.Text)

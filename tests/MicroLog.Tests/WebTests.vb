@@ -10,7 +10,7 @@ Public Class WebStandInFixture
         Directory.CreateDirectory(Dir)
         File.WriteAllText(Path.Combine(Dir, "qrz-users.txt"), "K9TST secret99" & vbLf)
         File.WriteAllText(Path.Combine(Dir, "qrz-calls.txt"),
-            "call KA1XYZ" & vbLf & "fname ANNA" & vbLf & "name PETERSEN" & vbLf & "addr2 SPRINGFIELD" & vbLf & "state ma" & vbLf & "grid fn32qc" & vbLf)
+            "call KA1XYZ" & vbLf & "fname ANNA" & vbLf & "name PETERSEN" & vbLf & "addr2 SPRINGFIELD" & vbLf & "state ma" & vbLf & "grid fn32qc" & vbLf & "class G" & vbLf)
         File.WriteAllText(Path.Combine(Dir, "spots.txt"),
             "K1TTT 14074.0 ZS6AAA 1152 ft8 -12" & vbLf & "DL7XX 7155.5 VK2ZZ 1158 usb 59" & vbLf & "OH2BBB 14025.0 JA1ABC 1203 cq up 1" & vbLf & "G4AAA 21025.0 UA3ABC 1149 cw" & vbLf)
         File.WriteAllText(Path.Combine(Dir, "solar.txt"), "SFI 152" & vbLf & "K-Index 2" & vbLf)
@@ -83,6 +83,7 @@ Public Class WebTests
             Assert.Equal("Springfield", QrzDbFieldArray(7))
             Assert.Equal("MA", QrzDbFieldArray(8))
             Assert.Equal("FN32QC", QrzDbFieldArray(14))
+            Assert.Equal("G", QrzDbFieldArray(21))
             CallPrivate(Frm, "GetHamsRecFromQrzWebsite", "N0NE")
             Assert.Equal("N", RecInQrzDbYn)
             Assert.Equal("Not found: N0NE", Frm.TbNotes.Text)
@@ -97,10 +98,14 @@ Public Class WebTests
             CallPrivate(Frm, "GetHamsRecFromQrzWebsite", "KA1XYZ")
             Assert.Equal("Y", RecInQrzDbYn)
             Assert.Equal("Petersen", QrzDbFieldArray(5))
+            Assert.Equal("G", QrzDbFieldArray(21))
             CallPrivate(Frm, "GetHamsRecFromQrzWebsite", "N0NE")
             Assert.Equal("N", RecInQrzDbYn)
             Assert.Equal("Not found: N0NE", QrzErrorMessage)
             Assert.Equal("", QrzDbFieldArray(1) & QrzDbFieldArray(5))
+            QrzWebSessionKey = "stale"
+            CallPrivate(Frm, "GetHamsRecFromQrzWebsite", "KA1XYZ")
+            Assert.Equal("Your QRZ session key was invalid - you may need to logon to QRZ again", QrzErrorMessage)
         End Using
     End Sub
 
