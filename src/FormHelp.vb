@@ -65,12 +65,6 @@ Public Class FormHelp
             Next
             brushBlack.Dispose()
             SystemFont.Dispose()
-            ' ---------------------------------- restore the screen-display font
-            If CourierFontExists Then _
-                SystemFont = New System.Drawing.Font(FontNameToUse, FontSize)
-            SystemFont.Dispose()
-            ' -------------- just in case the next print job is a different font
-            '                  (not sure if this is as necessary as I thought)
             PrintDocumentX.Dispose()
 
         Catch ex As Exception

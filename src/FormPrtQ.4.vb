@@ -736,7 +736,6 @@ Print5160MailLabels:
 WindDown:
 
             brush.Dispose() : MLfontX.Dispose()
-            If CourierFontExists = True Then MLfontX = New Font(Font97, Fontsz97) : MLfontX.Dispose()
             PrintDocumentX.Dispose()
             ReturnCode = "Other-Print-Mail-Labs"
 

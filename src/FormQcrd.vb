@@ -397,7 +397,6 @@ Public Class FormQcrd
             NumLabsToPrt = 0
             If WhatToPrint = "QslCards" Then SmStartLabel = 1
             PrtLabIndex = 0
-            If CourierFontExists Then FontOneDotFive.Dispose() : FontOneDotFive = New Font(PaperFontName, PaperFontSize)
             FontOneDotFive.Dispose()
             SolidBrushObject.Dispose()
             MyImage.Dispose()

@@ -338,10 +338,6 @@ Partial Public Class FormSelF
 				e.Graphics.DrawString(NoSpacesLine, CourFont, StringBrush, PrintPos)
 			Next
 
-			If CourierFontExists = True Then
-				CourFont.Dispose()
-				CourFont = New Font(FontName, FontSize)
-			End If
 			CourFont.Dispose()
 			StringBrush.Dispose()
 
