@@ -352,7 +352,7 @@ UexitJg:
 
             Dim QSOringBy1Prefix As String = "?"
             Dim HisCallAnyPortion As String = "?"
-            Dim k1, k3, LenA, Slwill, ilo, NumbOfSlash, len1, len2, k3Save As Integer
+            Dim k1, k3, LenA, SlashPos, ilo, NumbOfSlash, len1, len2, k3Save As Integer
             Dim ChAny, AnsAddOn As String
             Dim NumbFound As Boolean
 
@@ -373,9 +373,9 @@ UexitJg:
             If LenA > 15 Then GoTo ExitPoint
             Dim cc1 As String
 
-            Dim ytyt As String = "[A-Z0-9/]"
+            Dim CallCharPattern As String = "[A-Z0-9/]"
             NumbOfSlash = 0
-            Slwill = -1
+            SlashPos = -1
 
             For k1 = 0 To LenA - 1
                 cc1 = CallEnt.Substring(k1, 1)
@@ -383,8 +383,8 @@ UexitJg:
                 ' its length and k1 stays in range for the loop. The ':' marks are stripped after
                 ' the loop, so a typed ':' goes too. Under Option Compare Text, this Like class
                 ' also accepts lower-case letters.
-                If cc1 Like ytyt = False Then CallEnt = CallEnt.Replace(cc1, ":")
-                If cc1 = "/" Then Slwill = k1 : NumbOfSlash += 1
+                If cc1 Like CallCharPattern = False Then CallEnt = CallEnt.Replace(cc1, ":")
+                If cc1 = "/" Then SlashPos = k1 : NumbOfSlash += 1
             Next k1
 
             CallEnt = CallEnt.Replace(":", "")
@@ -450,9 +450,9 @@ UexitJg:
 Part2:      OperatingPortable = True
 
             ' Located again because QRP removal may have moved the slash.
-            Slwill = CallEnt.IndexOf("/")
-            QSOringInts90 = CallEnt.Substring(0, Slwill)
-            QSOringInts91 = CallEnt.Substring(Slwill + 1)
+            SlashPos = CallEnt.IndexOf("/")
+            QSOringInts90 = CallEnt.Substring(0, SlashPos)
+            QSOringInts91 = CallEnt.Substring(SlashPos + 1)
 
             'break out each side and test the string lengths
 
