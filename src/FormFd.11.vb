@@ -114,7 +114,7 @@ CkModeXXX:
                 Dim OldBitMapFdBand As Bitmap = BitMapFdBand
                 BitMapFdBand = New Bitmap(NewlySelBandChartFileNameWithExt)
                 DispBandChart()
-                If OldBitMapFdBand IsNot Nothing AndAlso OldBitMapFdBand IsNot BitMapFdBand Then OldBitMapFdBand.Dispose()
+                If OldBitMapFdBand IsNot Nothing Then OldBitMapFdBand.Dispose()
             Else
             End If
 
