@@ -57,20 +57,14 @@ Partial Public Class FormMm
             ' GetResponse throws on connection or HTTP failure, so the message set just above is
             ' the one shown.
             Using WebResp As System.Net.WebResponse = WebReq.GetResponse()
-            QrzErrorMessage = "Unable to access the QRZ database"
-            Using DataStream As System.IO.Stream = WebResp.GetResponseStream()
-            QrzErrorMessage = "Unable to process the data returned from QRZ"
-            Using QrzDataStream As New System.IO.StreamReader(DataStream)
-            '   READ THE ENTIRE QRZ CALL BOOK RECORD AND SAVE IT IN "DataFromQrzWebSite"
-            DataFromQrzWebSite = QrzDataStream.ReadToEnd()
-            '   Close all of the web site connections
-            QrzDataStream.Close()
-            DataStream.Close()
-            DataStream.Dispose()
-            WebResp.Close()
-            WebResp.Dispose()
-            End Using
-            End Using
+                QrzErrorMessage = "Unable to access the QRZ database"
+                Using DataStream As System.IO.Stream = WebResp.GetResponseStream()
+                    QrzErrorMessage = "Unable to process the data returned from QRZ"
+                    Using QrzDataStream As New System.IO.StreamReader(DataStream)
+                        '   READ THE ENTIRE QRZ CALL BOOK RECORD AND SAVE IT IN "DataFromQrzWebSite"
+                        DataFromQrzWebSite = QrzDataStream.ReadToEnd()
+                    End Using
+                End Using
             End Using
             '
             DataFromQrzWebSite = DataFromQrzWebSite.Replace("'"c, "`"c).Trim
