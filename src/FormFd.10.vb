@@ -221,6 +221,7 @@ Partial Public Class FormFd
             Call CreateAddRecValStrForSqlStmt("HamLogTable")
             Dim InsertSqlString As String = "INSERT INTO HamLogTable " & SqlStmtLogFields & SqlStmtLogFieldValues
             OleDbCmd = New OleDbCommand(InsertSqlString, MainOleDbConnection)
+            For Each V As String In SqlStmtLogFieldParams : OleDbCmd.Parameters.AddWithValue("?", If(V, "")) : Next
             OleDbCmd.ExecuteNonQuery()
             NumberOfRecordsInLog += 1
 
@@ -587,6 +588,7 @@ GoBackToFormMm:
             Call CreateAddRecValStrForSqlStmt("HamLogTable")
             Dim InsertSqlString As String = "INSERT INTO HamLogTable " & SqlStmtLogFields & SqlStmtLogFieldValues
             OleDbCm = New OleDbCommand(InsertSqlString, MainOleDbConnectio)
+            For Each V As String In SqlStmtLogFieldParams : OleDbCm.Parameters.AddWithValue("?", If(V, "")) : Next
             OleDbCm.ExecuteNonQuery()
 
             MainOleDbConnectio.Close()

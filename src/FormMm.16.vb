@@ -163,6 +163,7 @@ SeeCbBirthdayError00:
             CreateAddRecValStrForSqlStmt("HamLogTable")
             Dim StrInsert As String = "INSERT INTO HamLogTable " & SqlStmtLogFields & SqlStmtLogFieldValues
             Dim CommandInsert As New OleDbCommand(StrInsert, DbConnection)
+            For Each V As String In SqlStmtLogFieldParams : CommandInsert.Parameters.AddWithValue("?", If(V, "")) : Next
             CommandInsert.ExecuteNonQuery()
             ' The count goes up only after the insert has run without an exception.
             NumberOfRecordsInLog = NumberOfRecordsInLog + 1
@@ -489,6 +490,7 @@ MicroLogExit00:
             CreateAddRecValStrForSqlStmt("HamLogTable")
             Dim StrInsert As String = "INSERT INTO HamLogTable " & SqlStmtLogFields & SqlStmtLogFieldValues
             Dim CommandInsert As New OleDbCommand(StrInsert, DbConnection2)
+            For Each V As String In SqlStmtLogFieldParams : CommandInsert.Parameters.AddWithValue("?", If(V, "")) : Next
             CommandInsert.ExecuteNonQuery()
             NumberOfRecordsInLog = NumberOfRecordsInLog + 1
             DbConnection2.Close()

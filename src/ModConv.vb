@@ -26,6 +26,7 @@ Module ModConv
 
         SqlStmt = "INSERT INTO HamLogTable " & SqlStmtLogFields & SqlStmtLogFieldValues
         Dim LogFileCmd As OleDbCommand = New OleDbCommand(SqlStmt, LogConnection)
+        For Each V As String In SqlStmtLogFieldParams : LogFileCmd.Parameters.AddWithValue("?", If(V, "")) : Next
         LogFileCmd.ExecuteNonQuery()
         ' Counted only after the insert returns. There is no Try here, so a failed insert goes to
         ' the caller's Catch.

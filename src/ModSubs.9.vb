@@ -923,6 +923,7 @@ Partial Module ModSubs
             ' call must stay before this line.
             Dim SqlStmt As String = "UPDATE LogDefaultsTable " & SqlStmtLogDefSetString
             Dim Cmd As New OleDbCommand(SqlStmt, Con)
+            For Each V As String In SqlStmtLogDefSetParams : Cmd.Parameters.AddWithValue("?", If(V, "")) : Next
 
             Cmd.ExecuteNonQuery()
 

@@ -370,8 +370,10 @@ Partial Module ModSubs
     Public RigContStopBits As String
 
     Public SqlStmtLogFieldValues As String
+    Public SqlStmtLogFieldParams() As String
     Public SqlStmtLogDefFieldValues As String
     Public SqlStmtLogDefSetString As String
+    Public SqlStmtLogDefSetParams() As String
     Public StatStrStCnty As String
     Public StatStr1010 As String
     Public StatStrItu As String

@@ -145,8 +145,10 @@ Public Class MainWindowTests
         Enter("VE3QZX")
         Key(Mm.TbUtcDate, "20250102", Mm.TbUtcTime)
         Key(Mm.TbUtcTime, "1030", Mm.TbNotes)
+        ' Pasted text keeps its quotes.
+        Key(Mm.TbNotes, "Joe's ""rig""", Mm.TbCall)
         Mm.ButtonAdd.PerformClick()
-        Assert.Equal(1, Rows("SELECT count(*) FROM HamLogTable WHERE LogRecKeyYmdHmNnnn = '2025010210300000' AND HisCall = 'VE3QZX' AND StateCodeXmtrLoc = 'ON'"))
+        Assert.Equal(1, Rows("SELECT count(*) FROM HamLogTable WHERE LogRecKeyYmdHmNnnn = '2025010210300000' AND HisCall = 'VE3QZX' AND StateCodeXmtrLoc = 'ON' AND Notes = 'Joe''s ""rig""'"))
         Assert.Equal(1, Mm.ListView1.Items.Count)
         Assert.Equal("1", Mm.LabQsosX.Text)
         Assert.Equal("", Mm.TbCall.Text)

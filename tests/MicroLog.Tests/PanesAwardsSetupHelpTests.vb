@@ -105,12 +105,15 @@ Public Class PanesAwardsSetupHelpTests
         Dim Quote As New KeyPressEventArgs("'"c)
         GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(S.TbMyRig, {Quote})
         Assert.True(Quote.Handled)
+        S.TbMyRig.Text = "Joe's rig" ' pasted
+        S.ActiveControl = S.TbMyLoc
         S.ButtonLatLongGuess.PerformClick()
         S.ComboDtFmt.SelectedIndex = S.ComboDtFmt.FindStringExact("mm/dd/yyyy")
         S.ButtonExit.PerformClick()
-        MyCall = "" : DefMyLatitude = "" : DefMyLongitude = ""
+        MyCall = "" : DefMyLatitude = "" : DefMyLongitude = "" : DefMyRig = ""
         ReadTheLogDefaultsRecord(FullNameOfCurrentLogOpen)
         Assert.Equal("W0QZX", MyCall)
+        Assert.Equal("Joe's rig", DefMyRig)
         Assert.Equal("37.17", DefMyLatitude)
         Assert.Equal("-93.31", DefMyLongitude)
         Assert.Equal("12/15/2026", F.ListView1.Items(0).SubItems(2).Text)
