@@ -1221,7 +1221,7 @@ PuErMsg:
   Private Sub TbLoginPw_LostFocus(sender As Object, e As EventArgs) Handles TbLoginPw.LostFocus, TbLoginUn.LostFocus
     If HadFocus = "TbLoginPw" Then QrzPassword = TbLoginPw.Text.Trim
     If HadFocus = "TbLoginUn" Then QrzUsername = TbLoginUn.Text.Trim
-    LabLoginHd.Text = QrzUrl
+    LabLoginHd.Text = My.Settings.QrzXmlHttpsUrl
   End Sub
 
 End Class

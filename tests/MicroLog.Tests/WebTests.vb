@@ -62,7 +62,13 @@ Public Class WebTests
 
     <Fact>
     Public Sub QrzLoginKeepsTheSessionKeyAndAWrongPasswordShowsQrzsErrorText()
-        LogInToQrz("wrong", Sub(Frm) Assert.Equal("Username/password incorrect", Frm.LabLoginHd.Text))
+        LogInToQrz("wrong", Sub(Frm)
+                                Assert.Equal("Username/password incorrect", Frm.LabLoginHd.Text)
+                                ' Leaving the password box shows QRZ's address without the password.
+                                CallPrivate(Frm, "TbLoginUn_GotFocus", Frm.TbLoginPw, EventArgs.Empty)
+                                CallPrivate(Frm, "TbLoginPw_LostFocus", Frm.TbLoginPw, EventArgs.Empty)
+                                Assert.Equal(Global.MicroLog.My.MySettings.Default.QrzXmlHttpsUrl, Frm.LabLoginHd.Text)
+                            End Sub)
         LogInToQrz("secret99", Sub(Frm) Assert.False(Frm.PanelLogin.Visible))
         Dim Key As String = QrzWebSessionKey
         Assert.NotEqual("", Key)
