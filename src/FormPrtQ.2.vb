@@ -198,254 +198,254 @@ Partial Public Class FormPrtQ
 					If CurrentRec <> LogRecKeyYmdHmNnnn Then Exit For
 					'-----------------------------------------------------------------------------------------------------
 
-					CurrentString = """" & CurrentRec & ""","
+					CurrentString = """" & CurrentRec.Replace("""", """""") & ""","
 					CurrentRec = DbDataReader.Item("HisCall").ToString.Trim
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("UtcQsoDateYmd").ToString.Trim				   '"UtcQsoDateYmd",
 					' Date columns go through FormatDateForUser, so the file holds what that
 					' returns, not the stored text.
 					CurrentRec = FormatDateForUser(CurrentRec)
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("UtcQsoTimeHm").ToString.Trim				   '"UtcQsoTimeHm",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("LocalQsoDateYmd").ToString.Trim			 '"LocalQsoDateYmd",
 					CurrentRec = FormatDateForUser(CurrentRec)
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("LocalQsoTimeHm").ToString.Trim			 '"LocalQsoTimeHm",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("FirstName").ToString.Trim					   '"FirstName",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("LastName").ToString.Trim						'"LastName",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("StreetHomeLoc").ToString.Trim				 '"StreetHomeLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("CityHomeLoc").ToString.Trim					 '"CityHomeLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("CountyHomeLoc").ToString.Trim				'"CountyHomeLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("StateCodeHomeLoc").ToString.Trim		   '"StateCodeHomeLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("ZipHomeLoc").ToString.Trim					''"ZipHomeLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("CountryHomeLoc").ToString.Trim			   '"CountryHomeLoc",
 					' Two spaces before "(isl" or "(del" become one. "Name  (isl" is written as
 					' "Name (isl". The same is done for CountryXmtrLoc below.
 					CurrentRec = CurrentRec.Replace("  (isl", " (isl")
 					CurrentRec = CurrentRec.Replace("  (del", " (del")
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("CityXmtrLoc").ToString.Trim			  '"CityXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("CountyXmtrLoc").ToString.Trim		   '"CountyXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("StateCodeXmtrLoc").ToString.Trim		'"StateCodeXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("CountryXmtrLoc").ToString.Trim		  '"CountryXmtrLoc",
 					CurrentRec = CurrentRec.Replace("  (isl", " (isl")
 					CurrentRec = CurrentRec.Replace("  (del", " (del")
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("ContinentXmtrLoc").ToString.Trim		 '"ContinentXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("VanityCallYn").ToString.Trim				  '"VanityCallYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("Age").ToString.Trim							  '"Age",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("DateLicensed").ToString.Trim				  '"DateLicensed",
 					CurrentRec = FormatDateForUser(CurrentRec)
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("DateLicExpires").ToString.Trim			'"DateLicExpires",
 					CurrentRec = FormatDateForUser(CurrentRec)
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("PhoneHomeLoc").ToString.Trim				  '"PhoneHomeLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("EmailHomeLoc").ToString.Trim				  '"EmailHomeLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("Website").ToString.Trim						  '"Website",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("ArrlSectCodeXmtrLoc").ToString.Trim	   '"ArrlSectCodeXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("ThirdPartyYn").ToString.Trim		   '"ThirdPartyYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("CapitalXmtrLoc").ToString.Trim		   '"CapitalXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("SotaCodeXmtrLoc").ToString.Trim		   '"SotaCodeXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("NumberOfHamsXmtrLoc").ToString.Trim   '"NumberOfHamsXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("DxccPrefixXmtrLoc").ToString.Trim	   '"DxccPrefixXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("ItuZoneXmtrLoc").ToString.Trim		   '"ItuZoneXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("CqWazZoneXmtrLoc").ToString.Trim		   '"CqWazZoneXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("GridXmtrLoc").ToString.Trim				   '"GridXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("TimeDiffHimToUtcXmtrLoc").ToString.Trim '"TimeDiffHimToUtcXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("TimeDiffHimToMeXmtrLoc").ToString.Trim  '"TimeDiffHimToMeXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("LatitudeXmtrLoc").ToString.Trim			'"LatitudeXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("LongitudeXmtrLoc").ToString.Trim		   '"LongitudeXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("IotaCodeXmtrLoc").ToString.Trim		   '"IotaCodeXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("BearingXmtrLoc").ToString.Trim		  '"BearingXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("DistanceXmtrLoc").ToString.Trim		  '"DistanceXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("WpxPrefixXmtrLoc").ToString.Trim		  '"WpxPrefixXmtrLoc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("TenTenNumber").ToString.Trim				'"TenTenNumber",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("FistNumber").ToString.Trim					 '"FistNumber",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("QcwaNumber").ToString.Trim					 '"QcwaNumber",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("HisClass").ToString.Trim					   '"HisClass",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("PrevCall").ToString.Trim					   '"PrevCall",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("TypeStation").ToString.Trim				  '"TypeStation",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("ClubTrustee").ToString.Trim				  '"ClubTrustee",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("QslManager").ToString.Trim				   '"QslManager",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("QrpYn").ToString.Trim						  '"QrpYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("YlYn").ToString.Trim						   '"YlYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("mobileYn").ToString.Trim				   '"MobileYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("EchoLinkYn").ToString.Trim				 '"EchoLinkYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("IrlpYn").ToString.Trim				 '"IrlpYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("SatelliteYn").ToString.Trim				 '"SatelliteYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("SatelliteName").ToString.Trim			   '"SatelliteName",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("HowContact").ToString.Trim			   '"HowContact",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("QsoBand").ToString.Trim					 '"QsoBand",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("QsoFreq").ToString.Trim					 '"QsoFreq",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("QsoMode").ToString.Trim					 '"QsoMode",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("ReptHis2me").ToString.Trim				 '"ReptHis2me",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("ReptMe2him").ToString.Trim				 '"ReptMe2him",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("QslSentYn").ToString.Trim				   '"QslSentYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("DateQslSentYmd").ToString.Trim		  '"DateQslSentYmd",
 					CurrentRec = FormatDateForUser(CurrentRec)
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("QslRcvdYn").ToString.Trim				  '"QslRcvdYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("QsoConfRequestedYn").ToString.Trim		  '"QsoConfRequestedYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("QsoConfirmedYn").ToString.Trim			   '"QsoConfirmedYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("MyLocation").ToString.Trim					   '"MyLocation",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("MyLatitude").ToString.Trim					  '"MyLatitude",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("MyLongitude").ToString.Trim				   '"MyLongitude",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("MyTimeDiffMeToUtc").ToString.Trim		 '"MyTimeDiffMeToUtc",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("MyRig").ToString.Trim						   '"MyRig",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("MyXmtrPower").ToString.Trim			   '"MyXmtrPower",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("MyXmtrQrpYn").ToString.Trim		   ''"MyXmtrQrpYn",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("MyAntenna").ToString.Trim			   '"MyAntenna",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("LogNameShortForm").ToString.Trim	  '"LogNameShortForm",
-					CurrentString = CurrentString & """" & CurrentRec & ""","
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & ""","
 
 					CurrentRec = DbDataReader.Item("Notes").ToString.Trim					   ''"Notes",
 					' The last field gets a closing quote but no comma, matching the header line.
-					CurrentString = CurrentString & """" & CurrentRec & """"
+					CurrentString = CurrentString & """" & CurrentRec.Replace("""", """""") & """"
 
 					MyWriterText.WriteLine(CurrentString)
 					' Counts lines written, not selected items. A key matching several rows adds

@@ -69,32 +69,6 @@ Public Class FieldDayTests
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Fd.ListViewLog, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>
-    ''' Answers the next dialogs the program shows, in turn, by clicking their buttons with these
-    ''' captions.
-    ''' </summary>
-    Private Sub AnswerDialogsWith(ParamArray Captions As String())
-        Dim Left As New Queue(Of String)(Captions)
-        Dim T As New Timer With {.Interval = 100}
-        AddHandler T.Tick,
-            Sub()
-                For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    Dim B As Button = Buttons(F).FirstOrDefault(Function(X) X.Visible AndAlso String.Equals(X.Text.Replace("&", ""), Left.Peek(), StringComparison.OrdinalIgnoreCase))
-                    If F.Modal AndAlso B IsNot Nothing Then
-                        Left.Dequeue()
-                        If Left.Count = 0 Then T.Stop()
-                        B.PerformClick()
-                        Exit For
-                    End If
-                Next
-            End Sub
-        T.Start()
-    End Sub
-
-    Private Function Buttons(C As Control) As IEnumerable(Of Button)
-        Return C.Controls.OfType(Of Button).Concat(C.Controls.Cast(Of Control).SelectMany(Function(X) Buttons(X)))
-    End Function
-
     <Fact>
     Public Sub OpeningShowsTheLogsFieldDayContactsTotalsAndSections()
         OpenFieldDay("W1QZX,20 m,phone,3A,CT,CT,K,", "VE3QZX,40 m,cw,1D,ONE,ON,VE,", "W0QZX,40 m,rtty,2A,MO,MO,K,")

@@ -117,6 +117,19 @@ Public Class LogToolsTests
     End Sub
 
     <Fact>
+    Public Sub SelectedContactsAreExportedAsQuotedTextWithQuotesDoubled()
+        MakeDbFile(FullNameOfCurrentLogOpen, "UPDATE HamLogTable SET Notes = 'said ""hi""' WHERE HisCall = 'G4QZX'")
+        Dim F As FormPrtQ = PrtQWith("G4QZX")
+        AnswerDialogsWith("OK")
+        F.ComboTask.SelectedIndex = F.ComboTask.Items.Cast(Of Object).ToList.FindIndex(Function(I) I.ToString.EndsWith("(ascii) text file"))
+        Dim Lines() As String = File.ReadAllLines(Path.Combine(PathOfDocTxtFilesDir, "LogFile.txt"))
+        Assert.Equal(2, Lines.Length)
+        Assert.StartsWith("""LogRecKeyYmdHmNnnn"",""HisCall"",", Lines(0))
+        Assert.Contains(",""G4QZX"",", Lines(1))
+        Assert.EndsWith(",""said """"hi""""""", Lines(1))
+    End Sub
+
+    <Fact>
     Public Sub ALabelTestSheetPrintsAndTheFormStaysForTheLabels()
         Dim F As FormPrtQ = PrtQWith()
         Dim Preview As New Drawing.Printing.PreviewPrintController()
