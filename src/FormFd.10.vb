@@ -437,7 +437,7 @@ GoBackToFormMm:
 
             Call PrintBandModeQsoBreakdown(FdBreakDownOk)
 
-            If FdBreakDownOk <> "Y" Then Exit Try
+            If FdBreakDownOk <> "Y" Then TimerOneSec.Enabled = True : Exit Try
 
             Call PrintGotaOpList()
             Call PrintDupeSheet()

@@ -164,7 +164,12 @@ Public Class FieldDayTests
     <Fact>
     Public Sub TheDocumentationFilesCountTheContacts()
         OpenFieldDay("W1QZX,20 m,phone,3A,CT,CT,K,", "N4QZX,40 m,cw,2A,WCF,FL,K,", "K6QZX,40 m,phone,1E,LAX,CA,K,Ann", "W1QZX,40 m,cw,3A,CT,CT,K,")
-        AnswerDialogsWith("OK", "ok")
+        ' A cancelled folder choice writes nothing, and the clock goes on (the click takes the focus
+        ' from the call box first, whose LostFocus starts the clock too).
+        AnswerDialogsWith("Cancel", "OK", "ok")
+        Fd.ButtonPrint.Select()
+        Fd.ButtonPrint.PerformClick()
+        Assert.True(Fd.TimerOneSec.Enabled)
         Fd.ButtonPrint.PerformClick()
         Dim Breakdown As String = File.ReadAllText(Path.Combine(PathOfDocTxtFilesDir, "BandModeQsoBreakdown.txt"))
         Assert.Contains("40 m        2              0              0", Breakdown)
