@@ -237,7 +237,7 @@ L_4:
                     End If
                     If TypeStation = "" Then
                         WorkString = BmaDbFieldArray(3)
-                        WorkString = WorkString.Substring(0, 1).ToUpper
+                        If WorkString.Length > 0 Then WorkString = WorkString.Substring(0, 1).ToUpper
                         If WorkString = "I" Then TypeStation = "Individual"
                         If WorkString = "B" Then TypeStation = "Club"
                         If WorkString = "C" Then TypeStation = "Club"

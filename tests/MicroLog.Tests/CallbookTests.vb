@@ -57,12 +57,17 @@ Public Class CallbookTests
     <Fact>
     Public Sub HamCallGivesTheRecordOfAFoundCall()
         PathToBmaDb = Folder("Ham0", "hamcall.dat", "HAMCALL 1",
-            "G3XYZ|2=a|3=I|4=peter|6=brown|9=leeds|13=19850301|20=g4qsl|27=12345")
+            "G3XYZ|2=a|3=I|4=peter|6=brown|9=leeds|13=19850301|20=g4qsl|27=12345", "G4XYZ|4=anne|6=green|9=york")
         Run("GetHamsRecFromBmaCbDb", "G3XYZ")
         Assert.Equal("Y", RecInBmaDbYn)
         Assert.Equal({"G3XYZ", "A", "Peter", "Brown", "Leeds", "19850301", "G4QSL"},
                      {BmaDbFieldArray(1), BmaDbFieldArray(2), BmaDbFieldArray(4), BmaDbFieldArray(6),
                       BmaDbFieldArray(9), BmaDbFieldArray(13), BmaDbFieldArray(20)})
+        ' A record without a station type still fills the rest.
+        Run("ClearQsoRelatedVars")
+        Run("GetHamsRecFromBmaCbDb", "G4XYZ")
+        Run("CopyBmaQrzOrRacDataToHamsData", "Bma", "G4XYZ")
+        Assert.Equal({"", "Anne", "Green", "York"}, {TypeStation, FirstName, LastName, CityHomeLoc})
         Run("GetHamsRecFromBmaCbDb", "K9NOT")
         Assert.Equal("N", RecInBmaDbYn)
         PathToBmaDb = Folder("Other", "hamcall.dat", "G3XYZ|4=Peter")
