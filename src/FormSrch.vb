@@ -395,7 +395,7 @@ Public Class FormSrch
 
             ' County, state, country, class, type and previous call must match exactly. Name,
             ' city, zip and grid are prefix matches through LIKE 'value%'.
-            If County.Length > 1 Then
+            If County.Length > 1 And TbCounty.Enabled Then
                 If SqlCriterion <> "" Then SqlCriterion &= " AND "
                 SqlCriterion &= "County = '" & SqlQuoted(County) & "' "
             End If
@@ -407,7 +407,7 @@ Public Class FormSrch
                 SqlCriterion &= "State = '" & SqlQuoted(StateCode) & "' "
             End If
 
-            If Zip.Length > 1 Then
+            If Zip.Length > 1 And TbZip.Enabled Then
                 If SqlCriterion <> "" Then SqlCriterion &= " AND "
                 SqlCriterion &= "Zip Like '" & SqlQuoted(Zip) & "%' "
             End If
@@ -417,24 +417,24 @@ Public Class FormSrch
                 SqlCriterion &= "Country = '" & SqlQuoted(Country) & "' "
             End If
 
-            If Grid.Length > 1 Then
+            If Grid.Length > 1 And TbGrid.Enabled Then
                 If SqlCriterion <> "" Then SqlCriterion &= " AND "
                 SqlCriterion &= "Grid Like '" & SqlQuoted(Grid) & "%' "
             End If
 
-            If HisClass.Length > 1 Then
+            If HisClass.Length > 1 And ComboClass.Enabled Then
                 If SqlCriterion <> "" Then SqlCriterion &= " AND "
                 SqlCriterion &= "Class = '" & SqlQuoted(HisClass) & "' "
             End If
 
             ' Any selected station type counts; the empty combo entry leaves TypeStation empty.
-            If TypeStation.Length > 0 Then
+            If TypeStation.Length > 0 And ComboTypeStation.Enabled Then
                 If SqlCriterion <> "" Then SqlCriterion &= " AND "
                 SqlCriterion &= "TypeStation = '" & SqlQuoted(TypeStation) & "' "
             End If
 
             ' Three characters minimum, the same as the LostFocus trim.
-            If PrevCall.Length > 2 Then
+            If PrevCall.Length > 2 And TbPrevCall.Enabled Then
                 If SqlCriterion <> "" Then SqlCriterion &= " AND "
                 SqlCriterion &= "PrevCall = '" & SqlQuoted(PrevCall) & "' "
             End If
@@ -1070,7 +1070,7 @@ Bypass:
                 Country = ComboCountry.Text.Trim
                 ' Fields that apply only to US/Canada callbook records are hidden and disabled for
                 ' any other country. Hiding does not clear their stored values; DisplayDxRecords
-                ' reads only LastName, City and Country.
+                ' reads only LastName, City and Country, and DisplayUsVeRecords skips a disabled box.
                 If Country <> "United States" And Country <> "Canada" Then
                     ' For other countries the name box is labelled first name. DisplayDxRecords
                     ' puts DxName in the first-name column to match.
@@ -1121,10 +1121,10 @@ BadCombo:
             TestS &= Country + Grid + HisClass + TypeStation
             TestS &= PrevCall
             TestS = TestS.Trim
-            ' A county without a state disables the display button. DisplayUsVeRecords also
-            ' refuses a United States search in that case, matching the "also requires the state"
-            ' hint.
-            If County <> "" And StateCode = "" Then TestS = ""
+            ' A county without a state disables the display button while the county box is
+            ' offered. DisplayUsVeRecords also refuses a United States search in that case,
+            ' matching the "also requires the state" hint.
+            If County <> "" And StateCode = "" And TbCounty.Enabled Then TestS = ""
             ' -------------------------------------------
             If TestS = "" Then
                 ButtonDisp.Enabled = False
@@ -1490,7 +1490,7 @@ BadCombo:
             Test1 = Test1.Trim
             ' Same rule as in the combo handler: a county without a state leaves no usable
             ' criterion.
-            If County <> "" And StateCode = "" Then Test1 = ""
+            If County <> "" And StateCode = "" And TbCounty.Enabled Then Test1 = ""
             ' -------------------------------------------
             If Test1 = "" Then
                 ButtonDisp.Enabled = False

@@ -183,6 +183,13 @@ Public Class LogToolsTests
         Assert.Equal("", Search())
         TypeInto(F, F.TbCity, "", "TbLastName_GotFocus", "TbLastName_LostFocus")
         TypeInto(F, F.TbLastName, "", "TbLastName_GotFocus", "TbLastName_LostFocus")
+        ' A county typed for the United States is hidden for Canada and not searched for there.
+        TypeInto(F, F.TbCounty, "Hartford", "TbLastName_GotFocus", "TbLastName_LostFocus")
+        F.ActiveControl = F.ComboCountry
+        F.ComboCountry.SelectedIndex = F.ComboCountry.FindStringExact("Canada")
+        TypeInto(F, F.TbCity, "Ottawa", "TbLastName_GotFocus", "TbLastName_LostFocus")
+        Assert.Equal("VE3QZX", Search())
+        TypeInto(F, F.TbCity, "", "TbLastName_GotFocus", "TbLastName_LostFocus")
         F.ActiveControl = F.ComboCountry
         F.ComboCountry.SelectedIndex = F.ComboCountry.FindStringExact("Japan")
         Assert.Equal("JA1QZX", Search())
