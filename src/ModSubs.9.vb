@@ -130,10 +130,11 @@ Partial Module ModSubs
                     For II = 0 To FreqStr.Length - 1
 
                         CpDataStategeeHex = FreqStr.Substring(II, 1)
-                        ' Zeros among the first three characters become spaces and are trimmed
-                        ' below, so "0014.035.000" shows as "14.035.000". The fourth digit is
-                        ' always kept, so "0000.500.000" shows as "0.500.000".
-                        If II < 3 And CpDataStategeeHex = "0" Then CpDataStategeeHex = " "
+                        ' Leading zeros among the first three characters become spaces and are
+                        ' trimmed below, so "0014.035.000" shows as "14.035.000" and "0104.035.000"
+                        ' as "104.035.000". The fourth digit is always kept, so "0000.500.000"
+                        ' shows as "0.500.000".
+                        If II < 3 And CpDataStategeeHex = "0" And RcFreq.Trim = "" Then CpDataStategeeHex = " "
 
                         RcFreq = RcFreq & CpDataStategeeHex
 
@@ -644,7 +645,7 @@ Partial Module ModSubs
             Dim II As Integer
 
             Dim CpDataByteArr(5) As String
-            Dim TempCharArr(7) As String
+            Dim TempCharArr(13) As String
 
             'Initialize
             CpDataStategee = ""

@@ -49,6 +49,7 @@ Public Class RigTests
 
     <Theory>
     <InlineData("Icom", "FE FE E0 94 03 00 50 03 14 00 FD", "14.035.000", "20 m", "")>
+    <InlineData("Icom", "FE FE E0 94 03 00 00 10 04 23 FD", "2304.100.000", "other", "")>
     <InlineData("Kenwood", "FA00003573000;", "3.573.000", "80 m", "")>
     <InlineData("TenTec Orion", "@AF07030000\r", "7.030.000", "40 m", "")>
     <InlineData("Yaesu  FT-897-D", "01 40 35 00 02", "14,035,000", "20 m", "cw")>
@@ -70,6 +71,7 @@ Public Class RigTests
     <InlineData("Icom", "FE FE E0 94 04 03 01 FD", "cw")>
     <InlineData("Kenwood", "MD2;", "phone")>
     <InlineData("TenTec Orion", "@RMM5\r", "fm")>
+    <InlineData("TenTec Orion", "40 52 4D 4D 30 31 30 30 30 32 0D 0A", "phone")>
     Public Sub ModeReplyGivesTheLogsMode(RigType As String, Reply As String, Mode As String)
         RigContRigType = RigType
         Received(Reply)
