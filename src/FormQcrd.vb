@@ -351,7 +351,7 @@ Public Class FormQcrd
                 TheirCall = ArrPrtLab(PrtLabNum, 1).Trim
                 Line = TheirCall.PadRight(10)
 
-                TheirMoDaYr = ArrPrtLab(PrtLabNum, 2).Trim
+                TheirMoDaYr = ArrPrtLab(PrtLabNum, 2).Trim.PadRight(8)
 
                 Line = Line & " " & TheirMoDaYr.PadRight(8)
                 TheirTime = ArrPrtLab(PrtLabNum, 3).Trim
@@ -374,11 +374,11 @@ Public Class FormQcrd
                 e.Graphics.DrawString(Line, FontOneDotFive, SolidBrushObject, PointF)
 
                 LabHisCallX.Text = TheirCall
-                ' The date is expected in MM/DD/YY form, eight characters long. The year label
+                ' The date is expected in MM/DD/YY form, padded to eight characters. The year label
                 ' gets only the two-digit year, taken from positions 6 and 7.
-                LabMoX.Text = TheirMoDaYr.PadRight(8).Substring(0, 2)
-                LabDaX.Text = TheirMoDaYr.PadRight(8).Substring(3, 2)
-                LabYyyyX.Text = TheirMoDaYr.PadRight(8).Substring(6, 2)
+                LabMoX.Text = TheirMoDaYr.Substring(0, 2)
+                LabDaX.Text = TheirMoDaYr.Substring(3, 2)
+                LabYyyyX.Text = TheirMoDaYr.Substring(6, 2)
                 LabTimeX.Text = TheirTime
                 LabBaX.Text = TheirBand
                 LabModeX.Text = TheirMode
